@@ -1,0 +1,54 @@
+Partial Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ContextStatusMenuStrip1 As ContextMenuStrip
+    Friend WithEvents ToolStripMenuItemClear As ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
+    Friend WithEvents ToolStripProgressBar1 As ToolStripProgressBar
+    Friend WithEvents mnuMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents NewToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BASICProgramToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AssemblerProgramToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LibraryToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ContentsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SearchToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents MemoryMapToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents HomepageToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator19 As ToolStripSeparator
+    Friend WithEvents AboutToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents WindowToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TileHorizontallyToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TileVerticallyToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CascadeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ArrangeIconsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ExtrasToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PuzzleToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents txtTrace As TextBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents OpenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BASICFileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AssemblyFileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LibraryFileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents SaveToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ImportToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BASICFileToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents BinaryFileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents UserToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OptionsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolStripMain As ToolStrip
+    Friend WithEvents ToolStripButtonOptions As ToolStripButton
+    Friend WithEvents ToolStripDropDownNew As ToolStripDropDownButton
+    Friend WithEvents BASICFileToolStripMenuItem2 As ToolStripMenuItem
+End Class
