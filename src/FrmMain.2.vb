@@ -9,14 +9,14 @@ Partial Public Class FrmMain
 
     Private WithEvents m_MruList As MruList
 
-    Dim m_oSprites As New CSprites
-    Dim m_oCharSet As New CCharSet
+    Friend m_oSprites As New CSprites
+    Friend m_oCharSet As New CCharSet
     ''' <summary>
     ''' Upper bound 65535 gives 65536 bytes, one for each 16-bit value.
     ''' </summary>
     Dim m_byByteBuffer(65535) As Byte
-    Dim m_nChildWins As Integer = 0
-    Dim m_bDisplayingMemory As Boolean = False
+    Friend m_nChildWins As Integer = 0
+    Friend m_bDisplayingMemory As Boolean = False
 
     Private Sub m_MruList_OpenFile(ByVal file_name As String) Handles m_MruList.OpenFile
         Trace.WriteLine(file_name)

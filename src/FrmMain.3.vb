@@ -157,7 +157,7 @@ Partial Public Class FrmMain
 
             ' The window title comes from the dialog's text box, while the library name stored on
             ' the child comes from m_szName.
-            Dim sz As String = Me.dlgNewLibrary.txtLibName.Text
+            Dim sz As String = dlgNewLibrary.txtLibName.Text
             frmchild.Text = "Library - " & sz
 
             ' Save is enabled only here, once a new library window exists.

@@ -121,14 +121,14 @@ Partial Public Class frmProgram
 
         Return -1
     End Function
-    Private Function GetByteData(ByVal nLine As Integer) As CByteData
+    Private Function GetByteData(ByVal nLine As Integer) As chardata
         Dim nDataPos As Integer
         Dim bValid As Boolean
         Dim szData As String
         Dim n As Integer
         Dim szLines As String()
 
-        Dim byNewByteData As New CByteData
+        Dim byNewByteData As New chardata
 
         n = 0
         byNewByteData.nCount = 0
@@ -233,7 +233,7 @@ Partial Public Class frmProgram
         Dim nPos As Integer
         Dim szErr As String
         Dim szDataTmp As String
-        Dim byNewByteData As CByteData
+        Dim byNewByteData As chardata
         Dim nCharCnt As Integer
 
 

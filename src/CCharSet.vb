@@ -1,0 +1,4 @@
+' PENDING: placeholder, to be completed
+Public Class CCharSet
+
+End Class

@@ -1,0 +1,5 @@
+' PENDING: placeholder, to be completed
+Public Class dlgConfig
+    Inherits System.Windows.Forms.Form
+
+End Class

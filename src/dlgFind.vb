@@ -1,0 +1,5 @@
+' PENDING: placeholder, to be completed
+Public Class dlgFind
+    Inherits System.Windows.Forms.Form
+    Public m_szFind As String
+End Class

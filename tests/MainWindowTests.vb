@@ -1,0 +1,39 @@
+Public Class MainWindowTests
+
+    <Fact>
+    Public Sub NewBasicProgramOpensAnEditorWindow()
+        Dim oMain As FrmMain = MainWindow()
+        Click(oMain.BASICProgramToolStripMenuItem)
+        Dim oChild As frmProgram = DirectCast(oMain.ActiveMdiChild, frmProgram)
+        Assert.NotNull(oChild)
+        Assert.Equal("", oChild.txtProgram.Text)
+        Assert.Equal(1, oMain.ProgramMode)
+    End Sub
+
+    <Fact>
+    Public Sub TracedMessageReachesOutputPanelAndLog()
+        Dim oMain As FrmMain = MainWindow()
+        oMain.oTrace.Trace("hello output")
+        oMain.oTrace.TraceError("bad line")
+        Assert.Contains("hello output" & vbCrLf & "Error: bad line", oMain.txtTrace.Text)
+        Assert.Contains("Error: bad line", File.ReadAllText(Path.Combine(TestFolder, "log.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub RecentFileIsListedAndComesBackAfterRestart()
+        Dim oMenu As New ToolStripMenuItem("File")
+        oMenu.DropDownItems.Add("Exit")
+        Dim szApp As String = "C64PrgGenTest" & Process.GetCurrentProcess().Id
+        Dim oList As New MruList(szApp, oMenu, 4)
+        oList.Add("one.bas")
+        oList.Add("two.bas")
+        oList.Add("one.bas")
+        Dim oAgain As New ToolStripMenuItem("File")
+        oAgain.DropDownItems.Add("Exit")
+        Dim oRestarted As New MruList(szApp, oAgain, 4)
+        Dim szItems As String() = oAgain.DropDownItems.Cast(Of ToolStripItem).Select(Function(o) o.Text).ToArray()
+        Assert.Equal({"&1 one.bas", "&2 two.bas", "", "Exit"}, szItems)
+        DeleteSetting(szApp)
+    End Sub
+
+End Class
