@@ -127,6 +127,7 @@ Partial Public Class FrmMain
             Dim newMDIChild As frmProgram = New frmProgram
             newMDIChild.MdiParent = Me
             newMDIChild.m_szProgType = "ASSY"
+            newMDIChild.m_szFileName = FileName
             newMDIChild.Show()
             If My.Settings.cfgMaxOnStart = True Then
                 newMDIChild.WindowState = FormWindowState.Maximized
@@ -168,6 +169,7 @@ Partial Public Class FrmMain
                 Dim newMDIChild As frmProgram = New frmProgram
                 newMDIChild.MdiParent = Me
                 newMDIChild.m_szProgType = "ASSY"
+                newMDIChild.m_szFileName = FileName
                 newMDIChild.Show()
                 If My.Settings.cfgMaxOnStart = True Then
                     newMDIChild.WindowState = FormWindowState.Maximized

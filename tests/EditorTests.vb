@@ -1,0 +1,186 @@
+''' <summary>
+''' Editor windows and their files (issue 3): new, open, save, recent files, edit, find, windows.
+''' </summary>
+Public Class EditorTests
+
+    ''' <summary>A file in the test folder holding szText.</summary>
+    Private Function MakeFile(ByVal szName As String, ByVal szText As String) As String
+        Dim szPath As String = Path.Combine(TestFolder, szName)
+        File.WriteAllText(szPath, szText)
+        Return szPath
+    End Function
+
+    Private Function Editor(ByVal oMain As FrmMain) As frmProgram
+        Return DirectCast(oMain.ActiveMdiChild, frmProgram)
+    End Function
+
+    <Fact>
+    Public Sub NewWindowsOfEachTypeShowTheirProgramMenuAndToolbar()
+        Dim oMain As FrmMain = QuietMainWindow()
+        Click(oMain.BASICProgramToolStripMenuItem)
+        Dim oBasic As frmProgram = Editor(oMain)
+        Assert.Equal("BASIC", oBasic.m_szProgType)
+        Assert.True(oBasic.ProgramToolStripMenuItemBASIC.Visible)
+        Assert.False(oBasic.ProgramToolStripMenuItemAssy.Visible)
+        Click(oMain.AssemblerProgramToolStripMenuItem)
+        Dim oAssy As frmProgram = Editor(oMain)
+        Assert.Equal("ASSY", oAssy.m_szProgType)
+        Assert.True(oAssy.ProgramToolStripMenuItemAssy.Visible)
+        Click(oMain.PBASICProgramToolStripMenuItem)
+        Dim oPBasic As frmProgram = Editor(oMain)
+        Assert.Equal("PBASIC", oPBasic.m_szProgType)
+        Assert.Equal("", oPBasic.txtProgram.Text)
+        Assert.Equal(3, oMain.MdiChildren.Length)
+        Assert.True(oMain.ToolStripProgram.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub OpenShowsTheFileTitledWithItsPathTracedAndFirstInRecentList()
+        Dim oMain As FrmMain = QuietMainWindow()
+        For Each oCase In {Tuple.Create(oMain.BASICFileToolStripMenuItem, "open.bas", "10 PRINT ""HI"""),
+                           Tuple.Create(oMain.AssemblyFileToolStripMenuItem, "open.asm", "  lda #1"),
+                           Tuple.Create(oMain.PBASICFileToolStripMenuItem, "open.prb", "let a = 1")}
+            Dim szPath As String = MakeFile(oCase.Item2, oCase.Item3)
+            AnswerFileDialog(Sub() Click(oCase.Item1), szPath)
+            Assert.Equal(oCase.Item3, Editor(oMain).txtProgram.Text)
+            Assert.Equal(szPath, Editor(oMain).Text)
+            Assert.Contains("Loaded file """ & szPath & """", oMain.txtTrace.Text)
+            Assert.Equal(szPath, RecentFiles(oMain)(0))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsWritesEachTypeAndSaveThenWritesInPlace()
+        Dim oMain As FrmMain = QuietMainWindow()
+        For Each oCase In {Tuple.Create(oMain.BASICProgramToolStripMenuItem, "saved.bas"),
+                           Tuple.Create(oMain.AssemblerProgramToolStripMenuItem, "saved.asm"),
+                           Tuple.Create(oMain.PBASICProgramToolStripMenuItem, "saved.prb")}
+            Click(oCase.Item1)
+            Dim szPath As String = Path.Combine(TestFolder, oCase.Item2)
+            Editor(oMain).txtProgram.Text = "first"
+            AnswerFileDialog(Sub() Click(oMain.SaveAsToolStripMenuItem), szPath)
+            Assert.Equal("first", File.ReadAllText(szPath))
+            Assert.Equal(C64PrgGen.My.Settings.cfgAppName & " - " & szPath, Editor(oMain).Text)
+            SaveInPlace(oMain, szPath)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SaveOfAnOpenedAssemblyFileWritesItInPlace()
+        Dim oMain As FrmMain = QuietMainWindow()
+        Dim szPath As String = MakeFile("inplace.asm", "  rts")
+        AnswerFileDialog(Sub() Click(oMain.AssemblyFileToolStripMenuItem), szPath)
+        SaveInPlace(oMain, szPath)
+    End Sub
+
+    ''' <summary>File > Save of the active window writes its changed text to szPath, asking nothing.</summary>
+    Private Sub SaveInPlace(ByVal oMain As FrmMain, ByVal szPath As String)
+        Editor(oMain).txtProgram.Text = "second"
+        Assert.Null(AnswerForm(Sub() Click(oMain.SaveToolStripMenuItem), "DialogForm", Sub(o) Press(o, "Cancel")))
+        Assert.Equal("second", File.ReadAllText(szPath))
+    End Sub
+
+    <Fact>
+    Public Sub RecentFilesReopenAndAnUnknownExtensionAsksItsType()
+        Dim oMain As FrmMain = QuietMainWindow()
+        Dim szBas As String = MakeFile("recent.bas", "10 END")
+        Dim szOther As String = MakeFile("recent.src", "  nop")
+        AnswerFileDialog(Sub() Click(oMain.BASICFileToolStripMenuItem), szBas)
+        AnswerFileDialog(Sub() Click(oMain.BASICFileToolStripMenuItem), szOther)
+        Editor(oMain).Dispose()
+        Editor(oMain).Dispose()
+        Click(RecentItem(oMain, szBas))
+        Assert.Equal("BASIC", Editor(oMain).m_szProgType)
+        Assert.Equal("10 END", Editor(oMain).txtProgram.Text)
+        AnswerDialog(Of dlgConfirmFileType)(Sub() Click(RecentItem(oMain, szOther)),
+                                            Sub(oDlg)
+                                                oDlg.rbAssy.Checked = True
+                                                oDlg.OK_Button.PerformClick()
+                                            End Sub)
+        Assert.Equal("ASSY", Editor(oMain).m_szProgType)
+        Assert.Equal("  nop", Editor(oMain).txtProgram.Text)
+        Assert.Equal(2, oMain.MdiChildren.Length)
+    End Sub
+
+    ''' <summary>The recent files of the File menu, newest first.</summary>
+    Private Function RecentItem(ByVal oMain As FrmMain, ByVal szPath As String) As ToolStripItem
+        Return oMain.FileToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).First(Function(o) szPath.Equals(o.Tag))
+    End Function
+
+    ''' <summary>The recent files of the File menu, newest first.</summary>
+    Private Function RecentFiles(ByVal oMain As FrmMain) As String()
+        Return oMain.FileToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).
+            Where(Function(o) TypeOf o.Tag Is String).Select(Function(o) CStr(o.Tag)).ToArray()
+    End Function
+
+End Class
+
+''' <summary>
+''' Answers Mono's modal forms that TestHelpers cannot find by type: the file dialogs
+''' ("DialogForm") and message boxes ("MessageBoxForm").
+''' </summary>
+Public Module EditorDialogs
+
+    ''' <summary>
+    ''' MainWindow(), with the caps lock reminder of a BASIC window kept away: a new editor
+    ''' window reloads the saved settings, which undoes MainWindow's unsaved cfgCapsLockNagged.
+    ''' Mono's Save writes unchanged settings as blanks, so all are set before saving.
+    ''' </summary>
+    Public Function QuietMainWindow() As FrmMain
+        Dim oMain As FrmMain = MainWindow()
+        With C64PrgGen.My.Settings
+            If Not .cfgCapsLockNagged Then
+                For Each oProperty As Configuration.SettingsProperty In .Properties
+                    .Item(oProperty.Name) = .Item(oProperty.Name)
+                Next
+                .cfgCapsLockNagged = True
+                .Save()
+            End If
+        End With
+        Return oMain
+    End Function
+
+    ''' <summary>Runs action; when a visible form of type name szKind is open, calls answer with it.</summary>
+    Public Function AnswerForm(ByVal action As Action, ByVal szKind As String, ByVal answer As Action(Of Form)) As Form
+        Dim oFound As Form = Nothing
+        Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler oTimer.Tick, Sub()
+                                    For Each oForm As Form In Application.OpenForms
+                                        If oForm.GetType().Name = szKind AndAlso oForm.Visible Then
+                                            oFound = oForm
+                                            oTimer.Stop()
+                                            answer(oForm)
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+        oTimer.Start()
+        Try
+            action()
+        Finally
+            oTimer.Stop()
+            oTimer.Dispose()
+        End Try
+        Return oFound
+    End Function
+
+    ''' <summary>Presses the button of oForm whose text (without "&amp;") is szButton.</summary>
+    Public Sub Press(ByVal oForm As Form, ByVal szButton As String)
+        oForm.Controls.OfType(Of Button).First(Function(o) o.Text.Replace("&", "") = szButton).PerformClick()
+    End Sub
+
+    ''' <summary>Answers the Open or Save file dialog that action shows with the file szPath.</summary>
+    Public Sub AnswerFileDialog(ByVal action As Action, ByVal szPath As String)
+        Dim oDialog As Form = AnswerForm(action, "DialogForm", Sub(oForm)
+                                                                   oForm.Controls.OfType(Of ComboBox).First(Function(o) o.DropDownStyle <> ComboBoxStyle.DropDownList).Text = szPath
+                                                                   DirectCast(oForm.AcceptButton, Button).PerformClick()
+                                                               End Sub)
+        Assert.NotNull(oDialog)
+    End Sub
+
+    ''' <summary>Presses szButton on the message box that action shows; False if none showed.</summary>
+    Public Function AnswerBox(ByVal action As Action, ByVal szButton As String) As Boolean
+        Return AnswerForm(action, "MessageBoxForm", Sub(oForm) Press(oForm, szButton)) IsNot Nothing
+    End Function
+
+End Module
