@@ -102,6 +102,116 @@ Public Class EditorTests
         Assert.Equal(2, oMain.MdiChildren.Length)
     End Sub
 
+    <Fact>
+    Public Sub CutCopyPasteAndUndo()
+        Dim oMain As FrmMain = QuietMainWindow()
+        Click(oMain.BASICProgramToolStripMenuItem)
+        Dim oEditor As frmProgram = Editor(oMain)
+        oEditor.txtProgram.Text = "10 PRINT"
+        oEditor.txtProgram.Select(3, 5)
+        Click(oEditor.ToolStripMenuItemCopy)
+        Assert.Equal("PRINT", Clipboard.GetText())
+        Click(oEditor.ToolStripMenuItemCut)
+        Assert.Equal("10 ", oEditor.txtProgram.Text)
+        Click(oEditor.ToolStripMenuItemPaste)
+        Click(oEditor.ToolStripMenuItemPaste)
+        Assert.Equal("10 PRINTPRINT", oEditor.txtProgram.Text)
+        Click(oEditor.ToolStripMenuItemUndo)
+        Assert.Equal("10 PRINT", oEditor.txtProgram.Text)
+    End Sub
+
+    <Fact(Skip:="Mono's TextBox.GetLineFromCharIndex counts lines from 1, Windows' from 0: the lines are off by one")>
+    Public Sub CommentAndUncommentSelectionInBasicAndAssembler()
+        Dim oMain As FrmMain = QuietMainWindow()
+        C64PrgGen.My.Settings.cfgSmartComment = True
+        Click(oMain.BASICProgramToolStripMenuItem)
+        Dim oEditor As frmProgram = Editor(oMain)
+        oEditor.txtProgram.Text = "10 PRINT" & vbCrLf & "20 END"
+        oEditor.txtProgram.Select(0, 12)
+        Click(oEditor.ToolStripMenuItemCommentSel)
+        Assert.Equal({"10 REM PRINT", "20 REM END"}, oEditor.txtProgram.Lines.Take(2))
+        oEditor.txtProgram.Select(0, 16)
+        Click(oEditor.ToolStripMenuItemUnCommentSel)
+        Assert.Equal({"10 PRINT", "20 END"}, oEditor.txtProgram.Lines.Take(2))
+        Click(oMain.AssemblerProgramToolStripMenuItem)
+        oEditor = Editor(oMain)
+        oEditor.txtProgram.Text = "  lda #1" & vbCrLf & "  rts"
+        oEditor.txtProgram.Select(0, 0)
+        Click(oEditor.ToolStripMenuItemCommentSel)
+        Assert.Equal({";  lda #1", "  rts"}, oEditor.txtProgram.Lines.Take(2))
+        Click(oEditor.ToolStripMenuItemUnCommentSel)
+        Assert.Equal({"  lda #1", "  rts"}, oEditor.txtProgram.Lines.Take(2))
+    End Sub
+
+    <Fact>
+    Public Sub FindSelectsTheTextAndFindNextTheNextOne()
+        Dim oMain As FrmMain = QuietMainWindow()
+        Click(oMain.BASICProgramToolStripMenuItem)
+        Dim oEditor As frmProgram = Editor(oMain)
+        oEditor.txtProgram.Text = "10 PRINT A" & vbCrLf & "20 PRINT B"
+        AnswerDialog(Of dlgFind)(Sub() Click(oEditor.ToolStripMenuItemFind),
+                                 Sub(oDlg)
+                                     oDlg.txtFind.Text = "print"
+                                     oDlg.OK_Button.PerformClick()
+                                 End Sub)
+        Assert.Equal(3, oEditor.txtProgram.SelectionStart)
+        Assert.Equal(5, oEditor.txtProgram.SelectionLength)
+        Click(oEditor.ToolStripMenuItemFindNext)
+        Assert.Equal(15, oEditor.txtProgram.SelectionStart)
+    End Sub
+
+    <Fact>
+    Public Sub StatusBarFollowsTheCaret()
+        Dim oMain As FrmMain = QuietMainWindow()
+        Click(oMain.BASICProgramToolStripMenuItem)
+        Dim oText As TextBox = Editor(oMain).txtProgram
+        oText.Text = "10 PRINT" & vbCrLf & "20 END"
+        ClickText(oText, 3)
+        Dim nFirstLine As Integer = CInt(oMain.ToolStripStatusLabelLine.Text.Substring(6))
+        ClickText(oText, 13)
+        ' Mono counts TextBox lines from 1 (Windows from 0), so only the step is checked here.
+        Assert.Equal("Line: " & (nFirstLine + 1), oMain.ToolStripStatusLabelLine.Text)
+        Assert.Equal("Col: 4", oMain.ToolStripStatusColumn.Text)
+    End Sub
+
+    ''' <summary>Puts the caret at nPos and clicks the text box, as a user's click there does.</summary>
+    Private Sub ClickText(ByVal oText As TextBox, ByVal nPos As Integer)
+        oText.Select(nPos, 0)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oText, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub WindowMenuArrangesTheEditorWindows()
+        Dim oMain As FrmMain = QuietMainWindow()
+        Click(oMain.BASICProgramToolStripMenuItem)
+        Click(oMain.AssemblerProgramToolStripMenuItem)
+        Dim oFirst As Form = oMain.MdiChildren(0), oSecond As Form = oMain.MdiChildren(1)
+        Click(oMain.TileVerticallyToolStripMenuItem)
+        Assert.Equal(oFirst.Top, oSecond.Top)
+        Assert.Equal(oFirst.Width, Math.Abs(oFirst.Left - oSecond.Left))
+        Click(oMain.TileHorizontallyToolStripMenuItem)
+        Assert.Equal(oFirst.Left, oSecond.Left)
+        Assert.Equal(oFirst.Height, Math.Abs(oFirst.Top - oSecond.Top))
+        Click(oMain.CascadeToolStripMenuItem)
+        Assert.Equal(oSecond.Left - oFirst.Left, oSecond.Top - oFirst.Top)
+        Assert.NotEqual(oFirst.Top, oSecond.Top)
+        Click(oMain.ArrangeIconsToolStripMenuItem)
+    End Sub
+
+    <Fact>
+    Public Sub ExitAndClosingAnEditedWindowAskFirst()
+        Dim oMain As FrmMain = QuietMainWindow()
+        Assert.True(AnswerBox(Sub() Click(oMain.ExitToolStripMenuItem), "No"))
+        Assert.True(oMain.Visible)
+        Click(oMain.BASICProgramToolStripMenuItem)
+        Dim oEditor As frmProgram = Editor(oMain)
+        oEditor.txtProgram.Text = "10 END"
+        Assert.True(AnswerBox(Sub() oEditor.Close(), "Cancel"))
+        Assert.False(oEditor.IsDisposed)
+        Assert.True(AnswerBox(Sub() oEditor.Close(), "No"))
+        Assert.True(oEditor.IsDisposed)
+    End Sub
+
     ''' <summary>The recent files of the File menu, newest first.</summary>
     Private Function RecentItem(ByVal oMain As FrmMain, ByVal szPath As String) As ToolStripItem
         Return oMain.FileToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).First(Function(o) szPath.Equals(o.Tag))
