@@ -791,13 +791,13 @@ exit_read:
 
     Public Sub SaveBinaryToMemory(bAutoSave As Boolean)
         With FrmMain.m_oMemory
-            .m_byRAM(2048) = 1
-            .m_byRAM(2049) = 8
+            .m_byRAM(2048) = 0
 
             Dim x As Integer
-            ' Copies m_lMemPointer + 2 bytes; the last two are the bytes just past the program.
+            ' Copies m_lMemPointer + 2 bytes to 2049, where the links point; the last two are the
+            ' bytes just past the program.
             For x = 0 To m_lMemPointer + 1
-                .m_byRAM(2048 + x + 2) = m_byMemory(x)
+                .m_byRAM(2049 + x) = m_byMemory(x)
             Next
         End With
         FrmMain.m_oMemory.Updated = True
@@ -1220,9 +1220,9 @@ exit_read:
                             colTokens(nPtr).m_bValidToken = False
                             nPtr = nPtr + 1
                         End While
-                        ' Exit For ends the whole lookup loop, so statements after the colon are
-                        ' neither looked up nor counted in nCheckUC.
-                        Exit For
+                        ' The lookup goes on from the colon, so statements after it are tokenised.
+                        If colTokens(nPtr).sToken <> ":" Then Exit For
+                        i = nPtr - 1
                     End If
 
                     If colTokens(i).sToken = "REM" Then
@@ -1727,7 +1727,7 @@ past_data:
                         Trace.WriteLine("error -1")
                         Return -1
                     Else
-                        If IsNumeric(szCode(nQuote - 1)) Then
+                        If IsNumeric(szCode(0)) Then
                             If DecodeLeftMultiplier(szCode) Then
                                 szCode = m_szScreenCode
                                 szDisplay = CStr(m_nMultiplier)
@@ -1834,20 +1834,17 @@ past_data:
     ''' <summary>
     ''' Returns 1 when line numbers strictly increase. Otherwise it returns the negated first number
     ''' not above its predecessor, e.g. 10, 20, 15 gives -15 and 10, 10 gives -10. Lines whose Val
-    ''' is not positive, such as "!" comments and blanks, are skipped, and the scan begins at the
-    ''' second text-box line.
+    ''' is not positive, such as "!" comments and blanks, are skipped.
     ''' </summary>
-    Public Function CheckLineNumberSequence() As Integer
+    Public Function CheckLineNumberSequence(ByVal sLines() As String) As Integer
         Dim nIdx, nLines As Integer
         Dim nCheck As Integer = -1
         Dim nReturn As Integer
-        Dim sLines() As String
 
-        sLines = frmProgram.txtProgram.Lines
         nReturn = 1
-        nLines = frmProgram.txtProgram.Lines.GetUpperBound(0) + 1
+        nLines = sLines.GetUpperBound(0) + 1
 
-        For nIdx = 1 To nLines - 1
+        For nIdx = 0 To nLines - 1
             If (Not Trim(sLines(nIdx)) = "" And Val(sLines(nIdx)) > 0) Then
                 If Val(sLines(nIdx)) > nCheck Then
                     nCheck = Val(sLines(nIdx))

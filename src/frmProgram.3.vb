@@ -407,7 +407,7 @@ Partial Public Class frmProgram
         FrmMain.oTrace.Trace("Generation started")
         Me.Cursor = Cursors.WaitCursor
         'Line numbers must be sequential and valid 
-        Dim nErrLine As Integer = oPrg.CheckLineNumberSequence
+        Dim nErrLine As Integer = oPrg.CheckLineNumberSequence(szListings)
 
         ' A non-negative result lets generation continue.
         If nErrLine < 0 Then

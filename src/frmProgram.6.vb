@@ -43,7 +43,7 @@ Partial Public Class frmProgram
 
         Me.Cursor = Cursors.WaitCursor
 
-        nId = oPrg.CheckLineNumberSequence()
+        nId = oPrg.CheckLineNumberSequence(szProgramCode)
 
         If nId < 0 Then
             Dim szErrorMessage As String
@@ -209,7 +209,7 @@ Partial Public Class frmProgram
 
         Me.Cursor = Cursors.WaitCursor
 
-        nId = oPrg.CheckLineNumberSequence()
+        nId = oPrg.CheckLineNumberSequence(szProgramCode)
 
         If nId < 0 Then
             Dim szErrorMessage As String
@@ -375,7 +375,7 @@ Partial Public Class frmProgram
 
         Me.Cursor = Cursors.WaitCursor
 
-        nId = oPrg.CheckLineNumberSequence()
+        nId = oPrg.CheckLineNumberSequence(szProgramCode)
 
         If nId < 0 Then
             Dim szErrorMessage As String
