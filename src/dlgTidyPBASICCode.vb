@@ -1,7 +1,24 @@
-' PENDING: placeholder, to be completed
+''' <summary>
+''' Options of Reformat Code for pBASIC: the caller reads IndentCode, ColumnWidth (spaces a block
+''' level) and CaseOpts (0 no change, 1 upper case, 2 lower case) after OK.
+''' </summary>
 Public Class dlgTidyPBASICCode
-    Inherits System.Windows.Forms.Form
+
     Public IndentCode As Boolean
     Public ColumnWidth As Integer
     Public CaseOpts As Integer
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        IndentCode = chkIndentCode.Checked
+        ColumnWidth = CInt(nudColumnWidth.Value)
+        CaseOpts = If(radUpperCase.Checked, 1, If(radLowerCase.Checked, 2, 0))
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
 End Class
