@@ -1,10 +1,54 @@
-' PENDING: placeholder, to be completed
+''' <summary>
+''' Options for the sprite editor's Load > From Listing in a BASIC window. Each value counts only
+''' when its box is ticked; the caller reads the Use* flags and the values after OK.
+''' dlgGetSpriteDataFromAssy reuses this dialog with a start label in place of the start line.
+''' </summary>
 Public Class dlgGetSpriteData
-    Inherits System.Windows.Forms.Form
+
     Public UseStartLine As Boolean
     Public StartLine As Integer
     Public UseStartSprite As Boolean
     Public StartSprite As Integer
     Public UseGetThisManySprites As Boolean
     Public GetThisManySprites As Integer
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        If Not ReadStart() Then Return
+        If chkStartSprite.Checked AndAlso Not ReadNumber(txtStartSprite, 1, 65535, StartSprite, "Enter a valid start sprite number (1 or more)") Then Return
+        If chkCount.Checked AndAlso Not ReadNumber(txtCount, 1, 65535, GetThisManySprites, "Enter a valid number of sprites to get (1 or more)") Then Return
+        UseStartSprite = chkStartSprite.Checked
+        UseGetThisManySprites = chkCount.Checked
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    Private Sub chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkStart.CheckedChanged, chkStartSprite.CheckedChanged, chkCount.CheckedChanged
+        txtStart.Enabled = chkStart.Checked
+        txtStartSprite.Enabled = chkStartSprite.Checked
+        txtCount.Enabled = chkCount.Checked
+    End Sub
+
+    ''' <summary>
+    ''' Reads the first option, here a BASIC line number. False keeps the dialog open.
+    ''' </summary>
+    Protected Overridable Function ReadStart() As Boolean
+        UseStartLine = chkStart.Checked
+        Return Not UseStartLine OrElse ReadNumber(txtStart, 0, 63999, StartLine, "Enter a valid start line number (0-63999)")
+    End Function
+
+    ''' <summary>
+    ''' Reads a whole number from nMin to nMax into nValue, or tells the user with szMessage and
+    ''' returns False.
+    ''' </summary>
+    Protected Function ReadNumber(ByVal txtValue As TextBox, ByVal nMin As Integer, ByVal nMax As Integer, ByRef nValue As Integer, ByVal szMessage As String) As Boolean
+        If Integer.TryParse(Trim(txtValue.Text), nValue) AndAlso nValue >= nMin AndAlso nValue <= nMax Then Return True
+        MessageBox.Show(szMessage, My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Return False
+    End Function
+
 End Class

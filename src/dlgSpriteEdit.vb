@@ -1080,10 +1080,10 @@ Public Class dlgSpriteEdit
         Else
             For nLine = 0 To CType(szLines.GetUpperBound(0), Integer)
                 ' This is a prefix match on the line text, so 10 also matches a line starting 100.
-                ' The first matching line decides. DATA must then begin within its first 5
-                ' characters, so "100 data" passes but "1000 data" stops the import with an error.
+                ' The first matching line decides. DATA must then begin within its first 6
+                ' characters, as in FindFirstData, so "1000 data" passes.
                 If InStr(szLines(nLine), CStr(nLineNumber), CompareMethod.Text) = 1 Then    'found first match
-                    If InStr(szLines(nLine), "data", CompareMethod.Text) > 0 And InStr(szLines(nLine), "data", CompareMethod.Text) < 6 Then
+                    If InStr(szLines(nLine), "data", CompareMethod.Text) > 0 And InStr(szLines(nLine), "data", CompareMethod.Text) < 7 Then
                         bStartFound = True : nStartLine = nLine : Exit For
                     Else
                         MessageBox.Show("Not a valid start line, or invalid data.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Error)
