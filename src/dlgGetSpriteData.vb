@@ -14,8 +14,8 @@ Public Class dlgGetSpriteData
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         If Not ReadStart() Then Return
-        If chkStartSprite.Checked AndAlso Not ReadNumber(txtStartSprite, 1, 65535, StartSprite, "Enter a valid start sprite number (1 or more)") Then Return
-        If chkCount.Checked AndAlso Not ReadNumber(txtCount, 1, 65535, GetThisManySprites, "Enter a valid number of sprites to get (1 or more)") Then Return
+        If chkStartSprite.Checked AndAlso Not GetNumber(txtStartSprite.Text, 1, 65535, "Enter a valid start sprite number (1 or more)", StartSprite) Then Return
+        If chkCount.Checked AndAlso Not GetNumber(txtCount.Text, 1, 65535, "Enter a valid number of sprites to get (1 or more)", GetThisManySprites) Then Return
         UseStartSprite = chkStartSprite.Checked
         UseGetThisManySprites = chkCount.Checked
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -38,17 +38,7 @@ Public Class dlgGetSpriteData
     ''' </summary>
     Protected Overridable Function ReadStart() As Boolean
         UseStartLine = chkStart.Checked
-        Return Not UseStartLine OrElse ReadNumber(txtStart, 0, 63999, StartLine, "Enter a valid start line number (0-63999)")
-    End Function
-
-    ''' <summary>
-    ''' Reads a whole number from nMin to nMax into nValue, or tells the user with szMessage and
-    ''' returns False.
-    ''' </summary>
-    Protected Function ReadNumber(ByVal txtValue As TextBox, ByVal nMin As Integer, ByVal nMax As Integer, ByRef nValue As Integer, ByVal szMessage As String) As Boolean
-        If Integer.TryParse(Trim(txtValue.Text), nValue) AndAlso nValue >= nMin AndAlso nValue <= nMax Then Return True
-        MessageBox.Show(szMessage, My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-        Return False
+        Return Not UseStartLine OrElse GetNumber(txtStart.Text, 0, 63999, "Enter a valid start line number (0-63999)", StartLine)
     End Function
 
 End Class

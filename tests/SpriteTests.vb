@@ -114,4 +114,59 @@ Public Class SpriteTests
         Assert.StartsWith("; " & vbCrLf & " BYTE 128,0,0,0,0,0,0,0" & vbCrLf, szListing)
     End Sub
 
+    <Fact>
+    Public Sub SpriteGoesToMemoryAndComesBack()
+        Dim oMain As FrmMain = NoSprites()
+        oMain.m_oMemory.Clear()
+        EditFromMainMenu(oMain, Sub(oEdit)
+                                    oEdit.btnNew.PerformClick()
+                                    MouseAt(oEdit.pbSprite, MouseButtons.Left, 5, 5)
+                                    AnswerDialog(Of dlgGetLoadAddress)(Sub() Click(oEdit.ToMemoryToolStripMenuItem),
+                                                                       Sub(oAddress)
+                                                                           oAddress.txtAddress.Text = "$2000"
+                                                                           oAddress.OK_Button.PerformClick()
+                                                                       End Sub)
+                                End Sub)
+        Assert.Equal(128, oMain.m_oMemory.m_byRAM(&H2000))
+        Assert.Contains("2000  80 00", oMain.m_frmMemoryChild.txtMemory.Text)
+        oMain.m_oSprites.DeleteAllSprites()
+        EditFromMainMenu(oMain, Sub(oEdit)
+                                    AnswerDialog(Of dlgGetCharDataFromMemory)(Sub() Click(oEdit.FromMemoryToolStripMenuItem),
+                                                                              Sub(oGet)
+                                                                                  oGet.txtStartAddr.Text = "8192"
+                                                                                  oGet.txtNumSprites.Text = "1"
+                                                                                  oGet.txtStartSprite.Text = "1"
+                                                                                  oGet.OK_Button.PerformClick()
+                                                                              End Sub)
+                                End Sub)
+        Assert.Equal(1, oMain.m_oSprites.GetNumSprites())
+        Assert.Equal(&H800000L, oMain.m_oSprites.GetData(1, 0))
+    End Sub
+
+    <Fact>
+    Public Sub ListingOptionsRejectALineAbove63999AndAnEmptyLabel()
+        MainWindow()
+        Dim oBasic As New dlgGetSpriteData
+        AnswerDialog(Of dlgGetSpriteData)(Sub() oBasic.ShowDialog(), Sub(oGet)
+                                                                        oGet.chkStart.Checked = True
+                                                                        oGet.txtStart.Text = "64000"
+                                                                        AnswerBox(Sub() oGet.OK_Button.PerformClick(), "OK")
+                                                                        Assert.True(oGet.Visible)
+                                                                        oGet.txtStart.Text = "63999"
+                                                                        oGet.OK_Button.PerformClick()
+                                                                    End Sub)
+        Assert.Equal(DialogResult.OK, oBasic.DialogResult)
+        Assert.Equal(63999, oBasic.StartLine)
+        Dim oAssy As New dlgGetSpriteDataFromAssy
+        AnswerDialog(Of dlgGetSpriteDataFromAssy)(Sub() oAssy.ShowDialog(), Sub(oGet)
+                                                                                oGet.chkStart.Checked = True
+                                                                                AnswerBox(Sub() oGet.OK_Button.PerformClick(), "OK")
+                                                                                Assert.True(oGet.Visible)
+                                                                                oGet.txtStart.Text = " SPRITES "
+                                                                                oGet.OK_Button.PerformClick()
+                                                                            End Sub)
+        Assert.True(oAssy.UseStartLabel)
+        Assert.Equal("SPRITES", oAssy.StartLabel)
+    End Sub
+
 End Class
