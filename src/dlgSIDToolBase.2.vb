@@ -118,7 +118,7 @@ Partial Public Class dlgSIDToolBase
         txtAD.Text = m_cSID.Voices(m_nCurrentVoice).byAD.ToString
 
         ' TrackBar 1
-        TrackBar1.Value = m_cSID.Voices(m_nCurrentVoice).byPulseWidthHI * 256 + m_cSID.Voices(m_nCurrentVoice).byPulseWidthHI
+        TrackBar1.Value = m_cSID.Voices(m_nCurrentVoice).byPulseWidthHI * 256 + m_cSID.Voices(m_nCurrentVoice).byPulseWidthLO
         txtVar.Text = TrackBar1.Value.ToString
         ' Splits the 12-bit pulse width into a high and a low byte; 2048 gives 8 and 0.
         txtHi.Text = Int(TrackBar1.Value / 256).ToString
@@ -277,13 +277,13 @@ Partial Public Class dlgSIDToolBase
 
         byValue = 0
         ' Resonance fills the upper nibble and the routing bits the lower; resonance 9 with voice
-        ' 1 filtered gives 148. A resonance above 15 would not fit the byte.
+        ' 1 filtered gives 145. A resonance above 15 would not fit the byte.
         byValue = CLng(udResonance.Value) << 4
 
         If chkFiltExt.Checked Then byValue = byValue Or &H8UL
-        If chkFilterV1.Checked Then byValue = byValue Or &H4UL
+        If chkFilterV1.Checked Then byValue = byValue Or &H1UL
         If chkFilterV2.Checked Then byValue = byValue Or &H2UL
-        If chkFilterV3.Checked Then byValue = byValue Or &H1UL
+        If chkFilterV3.Checked Then byValue = byValue Or &H4UL
 
         ' Refresh Filter display/Variable
         m_cSID.byResonance = byValue

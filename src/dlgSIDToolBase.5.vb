@@ -33,7 +33,7 @@ Partial Public Class dlgSIDToolBase
             ' The loop runs Y from $19 (25) down to 1, and BNE exits once DEY reaches 0.
             txtCodeBuffer.Text += "    LDA #00" + vbCrLf
             txtCodeBuffer.Text += "    LDY #$19" + vbCrLf
-            txtCodeBuffer.Text += "BR1 STA $CB80,Y" + vbCrLf
+            txtCodeBuffer.Text += "BR1 STA $D3FF,Y" + vbCrLf
             txtCodeBuffer.Text += "    DEY" + vbCrLf
             txtCodeBuffer.Text += "    BNE BR1" + vbCrLf
         End If
@@ -215,7 +215,7 @@ Partial Public Class dlgSIDToolBase
             End If
             txtCodeBuffer.Text += "    LDA #00" + vbCrLf
             txtCodeBuffer.Text += "    LDY #$19" + vbCrLf
-            txtCodeBuffer.Text += "BR1 STA $CB80,Y" + vbCrLf
+            txtCodeBuffer.Text += "BR1 STA $D3FF,Y" + vbCrLf
             txtCodeBuffer.Text += "    DEY" + vbCrLf
             txtCodeBuffer.Text += "    BNE BR1" + vbCrLf
         End If
