@@ -1,0 +1,60 @@
+Imports System.Reflection
+
+Public Class SnippetTests
+
+    ''' <summary>Shows a snippet in the preview as a double-click on its tree node does.</summary>
+    Private Sub Preview(ByVal oDialog As dlgCodeSnippet, ByVal szDescription As String)
+        oDialog.tvSnippet.ExpandAll()
+        oDialog.tvSnippet.SelectedNode = oDialog.tvSnippet.Nodes(0).Nodes.Cast(Of TreeNode)().SelectMany(Function(o) o.Nodes.Cast(Of TreeNode)()).First(Function(o) o.Text = szDescription)
+        GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oDialog.tvSnippet, {New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)})
+    End Sub
+
+    <Fact>
+    Public Sub DefaultLibraryIsMadeAndASnippetIsInsertedAtTheStartLine()
+        File.Delete(Path.Combine(TestFolder, "snippets.xml"))
+        Dim oWindow As frmProgram = NewBasicWindow()
+        AnswerDialog(Of dlgCodeSnippet)(Sub() Click(oWindow.ToolStripMenuItemCodeSnippet),
+                                        Sub(oDialog)
+                                            Preview(oDialog, "Clear SID chip")
+                                            Assert.Contains("POKE", oDialog.txtPreview.Text)
+                                            oDialog.txtStartLine.Text = "100"
+                                            oDialog.OK_Button.PerformClick()
+                                        End Sub)
+        Assert.True(File.Exists(Path.Combine(TestFolder, "snippets.xml")))
+        Assert.StartsWith("100 REM S = 54272, START OF SID CHIP" & vbCrLf & "110 FOR L = S TO S+24", oWindow.txtProgram.Text)
+    End Sub
+
+    <Fact>
+    Public Sub NewSnippetIsKeptAndInsertedWithItsLabelsResolved()
+        Dim oWindow As frmProgram = NewBasicWindow()
+        AnswerDialog(Of dlgCodeSnippet)(Sub() Click(oWindow.ToolStripMenuItemCodeSnippet),
+                                        Sub(oDialog)
+                                            AnswerDialog(Of dlgNewSnippet)(Sub() oDialog.btnNew.PerformClick(),
+                                                                           Sub(oNew)
+                                                                               oNew.cboType.SelectedIndex = Constants.SnippetTypes.snpMisc
+                                                                               oNew.txtDescription.Text = "Count to 3"
+                                                                               oNew.txtCode.Text = "!1 PRINT X" & vbCrLf & "X=X+1" & vbCrLf & "IF X<3 THEN !1"
+                                                                               oNew.OK_Button.PerformClick()
+                                                                           End Sub)
+                                            Preview(oDialog, "Count to 3")
+                                            oDialog.txtStartLine.Text = "200"
+                                            oDialog.OK_Button.PerformClick()
+                                        End Sub)
+        Assert.Equal("200 PRINT X" & vbCrLf & "210 X=X+1" & vbCrLf & "220 IF X<3 THEN 200" & vbCrLf, oWindow.txtProgram.Text)
+        Assert.Contains("<description>Count to 3</description>", File.ReadAllText(Path.Combine(TestFolder, "snippets.xml")))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesASnippetFromTheLibrary()
+        Dim oWindow As frmProgram = NewBasicWindow()
+        AnswerDialog(Of dlgCodeSnippet)(Sub() Click(oWindow.ToolStripMenuItemCodeSnippet),
+                                        Sub(oDialog)
+                                            Preview(oDialog, "Plot a point at X,Y")
+                                            PressMessageBox(Sub() oDialog.btnDelete.PerformClick(), "Yes")
+                                            oDialog.OK_Button.PerformClick()
+                                        End Sub)
+        Assert.DoesNotContain("Plot a point at X,Y", File.ReadAllText(Path.Combine(TestFolder, "snippets.xml")))
+        Assert.Equal("", oWindow.txtProgram.Text)
+    End Sub
+
+End Class
