@@ -16,7 +16,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub NewWindowsOfEachTypeShowTheirProgramMenuAndToolbar()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         Click(oMain.BASICProgramToolStripMenuItem)
         Dim oBasic As frmProgram = Editor(oMain)
         Assert.Equal("BASIC", oBasic.m_szProgType)
@@ -36,7 +36,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub OpenShowsTheFileTitledWithItsPathTracedAndFirstInRecentList()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         For Each oCase In {Tuple.Create(oMain.BASICFileToolStripMenuItem, "open.bas", "10 PRINT ""HI"""),
                            Tuple.Create(oMain.AssemblyFileToolStripMenuItem, "open.asm", "  lda #1"),
                            Tuple.Create(oMain.PBASICFileToolStripMenuItem, "open.prb", "let a = 1")}
@@ -51,7 +51,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub SaveAsWritesEachTypeAndSaveThenWritesInPlace()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         For Each oCase In {Tuple.Create(oMain.BASICProgramToolStripMenuItem, "saved.bas"),
                            Tuple.Create(oMain.AssemblerProgramToolStripMenuItem, "saved.asm"),
                            Tuple.Create(oMain.PBASICProgramToolStripMenuItem, "saved.prb")}
@@ -67,7 +67,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub SaveOfAnOpenedAssemblyFileWritesItInPlace()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         Dim szPath As String = MakeFile("inplace.asm", "  rts")
         AnswerFileDialog(Sub() Click(oMain.AssemblyFileToolStripMenuItem), szPath)
         SaveInPlace(oMain, szPath)
@@ -82,7 +82,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub RecentFilesReopenAndAnUnknownExtensionAsksItsType()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         Dim szBas As String = MakeFile("recent.bas", "10 END")
         Dim szOther As String = MakeFile("recent.src", "  nop")
         AnswerFileDialog(Sub() Click(oMain.BASICFileToolStripMenuItem), szBas)
@@ -104,7 +104,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub CutCopyPasteAndUndo()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         Click(oMain.BASICProgramToolStripMenuItem)
         Dim oEditor As frmProgram = Editor(oMain)
         oEditor.txtProgram.Text = "10 PRINT"
@@ -122,7 +122,7 @@ Public Class EditorTests
 
     <Fact(Skip:="Mono's TextBox.GetLineFromCharIndex counts lines from 1, Windows' from 0: the lines are off by one")>
     Public Sub CommentAndUncommentSelectionInBasicAndAssembler()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         C64PrgGen.My.Settings.cfgSmartComment = True
         Click(oMain.BASICProgramToolStripMenuItem)
         Dim oEditor As frmProgram = Editor(oMain)
@@ -145,7 +145,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub FindSelectsTheTextAndFindNextTheNextOne()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         Click(oMain.BASICProgramToolStripMenuItem)
         Dim oEditor As frmProgram = Editor(oMain)
         oEditor.txtProgram.Text = "10 PRINT A" & vbCrLf & "20 PRINT B"
@@ -162,7 +162,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub StatusBarFollowsTheCaret()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         Click(oMain.BASICProgramToolStripMenuItem)
         Dim oText As TextBox = Editor(oMain).txtProgram
         oText.Text = "10 PRINT" & vbCrLf & "20 END"
@@ -182,7 +182,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub WindowMenuArrangesTheEditorWindows()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         Click(oMain.BASICProgramToolStripMenuItem)
         Click(oMain.AssemblerProgramToolStripMenuItem)
         Dim oFirst As Form = oMain.MdiChildren(0), oSecond As Form = oMain.MdiChildren(1)
@@ -200,7 +200,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub ExitAndClosingAnEditedWindowAskFirst()
-        Dim oMain As FrmMain = QuietMainWindow()
+        Dim oMain As FrmMain = MainWindow()
         Assert.True(AnswerBox(Sub() Click(oMain.ExitToolStripMenuItem), "No"))
         Assert.True(oMain.Visible)
         Click(oMain.BASICProgramToolStripMenuItem)
@@ -229,68 +229,3 @@ End Class
 ''' Answers Mono's modal forms that TestHelpers cannot find by type: the file dialogs
 ''' ("DialogForm") and message boxes ("MessageBoxForm").
 ''' </summary>
-Public Module EditorDialogs
-
-    ''' <summary>
-    ''' MainWindow(), with the caps lock reminder of a BASIC window kept away: a new editor
-    ''' window reloads the saved settings, which undoes MainWindow's unsaved cfgCapsLockNagged.
-    ''' Mono's Save writes unchanged settings as blanks, so all are set before saving.
-    ''' </summary>
-    Public Function QuietMainWindow() As FrmMain
-        Dim oMain As FrmMain = MainWindow()
-        With C64PrgGen.My.Settings
-            If Not .cfgCapsLockNagged Then
-                For Each oProperty As Configuration.SettingsProperty In .Properties
-                    .Item(oProperty.Name) = .Item(oProperty.Name)
-                Next
-                .cfgCapsLockNagged = True
-                .Save()
-            End If
-        End With
-        Return oMain
-    End Function
-
-    ''' <summary>Runs action; when a visible form of type name szKind is open, calls answer with it.</summary>
-    Public Function AnswerForm(ByVal action As Action, ByVal szKind As String, ByVal answer As Action(Of Form)) As Form
-        Dim oFound As Form = Nothing
-        Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler oTimer.Tick, Sub()
-                                    For Each oForm As Form In Application.OpenForms
-                                        If oForm.GetType().Name = szKind AndAlso oForm.Visible Then
-                                            oFound = oForm
-                                            oTimer.Stop()
-                                            answer(oForm)
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        oTimer.Start()
-        Try
-            action()
-        Finally
-            oTimer.Stop()
-            oTimer.Dispose()
-        End Try
-        Return oFound
-    End Function
-
-    ''' <summary>Presses the button of oForm whose text (without "&amp;") is szButton.</summary>
-    Public Sub Press(ByVal oForm As Form, ByVal szButton As String)
-        oForm.Controls.OfType(Of Button).First(Function(o) o.Text.Replace("&", "") = szButton).PerformClick()
-    End Sub
-
-    ''' <summary>Answers the Open or Save file dialog that action shows with the file szPath.</summary>
-    Public Sub AnswerFileDialog(ByVal action As Action, ByVal szPath As String)
-        Dim oDialog As Form = AnswerForm(action, "DialogForm", Sub(oForm)
-                                                                   oForm.Controls.OfType(Of ComboBox).First(Function(o) o.DropDownStyle <> ComboBoxStyle.DropDownList).Text = szPath
-                                                                   DirectCast(oForm.AcceptButton, Button).PerformClick()
-                                                               End Sub)
-        Assert.NotNull(oDialog)
-    End Sub
-
-    ''' <summary>Presses szButton on the message box that action shows; False if none showed.</summary>
-    Public Function AnswerBox(ByVal action As Action, ByVal szButton As String) As Boolean
-        Return AnswerForm(action, "MessageBoxForm", Sub(oForm) Press(oForm, szButton)) IsNot Nothing
-    End Function
-
-End Module

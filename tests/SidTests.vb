@@ -34,7 +34,7 @@ Public Class SidTests
         oSid.chkClearSID.Checked = True
         oSid.txtStart.Text = "10"
         oSid.TabControl1.SelectedTab = oSid.tpGenration
-        PressMessageBox(Sub() oSid.btnGenerate.PerformClick(), "OK")
+        AnswerBox(Sub() oSid.btnGenerate.PerformClick(), "OK")
         Dim szBasic As String = Clipboard.GetText()
         Assert.Contains("POKE SB+24,31", szBasic)
         Assert.Contains("POKE SB+0,49: POKE SB+1,28", szBasic)
@@ -46,7 +46,7 @@ Public Class SidTests
 
         oSid.optGenAssy.Checked = True
         oSid.RadioButton2.Checked = True
-        PressMessageBox(Sub() oSid.btnGenerate.PerformClick(), "OK")
+        AnswerBox(Sub() oSid.btnGenerate.PerformClick(), "OK")
         Dim szAssy As String = Clipboard.GetText()
         ' The clear loop stores to $D400-$D418 with Y from $19 down to 1.
         Assert.Contains("BR1 STA $D3FF,Y", szAssy)
@@ -58,7 +58,7 @@ Public Class SidTests
     Public Sub ResetClearsTheVoice()
         Dim oSid As dlgSIDToolBase = OpenSidTool()
         oSid.udAttack.Value = 9
-        PressMessageBox(Sub() oSid.btnReset.PerformClick(), "Yes")
+        AnswerBox(Sub() oSid.btnReset.PerformClick(), "Yes")
         Assert.Equal("0", oSid.txtAD.Text)
         Assert.Equal(0D, oSid.udAttack.Value)
         oSid.Close()

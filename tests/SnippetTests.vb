@@ -50,7 +50,7 @@ Public Class SnippetTests
         AnswerDialog(Of dlgCodeSnippet)(Sub() Click(oWindow.ToolStripMenuItemCodeSnippet),
                                         Sub(oDialog)
                                             Preview(oDialog, "Plot a point at X,Y")
-                                            PressMessageBox(Sub() oDialog.btnDelete.PerformClick(), "Yes")
+                                            AnswerBox(Sub() oDialog.btnDelete.PerformClick(), "Yes")
                                             oDialog.OK_Button.PerformClick()
                                         End Sub)
         Assert.DoesNotContain("Plot a point at X,Y", File.ReadAllText(Path.Combine(TestFolder, "snippets.xml")))

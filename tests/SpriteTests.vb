@@ -50,10 +50,10 @@ Public Class SpriteTests
                                     oEdit.btnNew.PerformClick()
                                     oEdit.txtDescription.Text = "ball"
                                     MouseAt(oEdit.pbSprite, MouseButtons.Left, 5, 5)
-                                    AnswerFile(Sub() Click(oEdit.ToFileToolStripMenuItem), szFile)
+                                    AnswerFileDialog(Sub() Click(oEdit.ToFileToolStripMenuItem), szFile)
                                 End Sub)
         oMain.m_oSprites.DeleteAllSprites()
-        EditFromMainMenu(oMain, Sub(oEdit) AnswerFile(Sub() Click(oEdit.FromFileToolStripMenuItem), szFile))
+        EditFromMainMenu(oMain, Sub(oEdit) AnswerFileDialog(Sub() Click(oEdit.FromFileToolStripMenuItem), szFile))
         Assert.Equal(1, oMain.m_oSprites.GetNumSprites())
         Assert.Equal("BALL", oMain.m_oSprites.GetSpriteDescription(1))
         Assert.Equal(&H800000L, oMain.m_oSprites.GetData(1, 0))

@@ -25,8 +25,18 @@ Public Module TestHelpers
     ''' <summary>The main window, shown, with no child window open.</summary>
     Public Function MainWindow() As FrmMain
         Dim szFolder As String = TestFolder
-        ' The caps lock reminder of the first BASIC window would wait for a click.
-        C64PrgGen.My.Settings.cfgCapsLockNagged = True
+        ' The caps lock reminder of the first BASIC window would wait for a click. A new editor
+        ' window reloads the saved settings, so it is saved; Mono's Save writes settings that were
+        ' never read as blanks, so all are read first.
+        With C64PrgGen.My.Settings
+            If Not .cfgCapsLockNagged Then
+                For Each oProperty As Configuration.SettingsProperty In .Properties
+                    .Item(oProperty.Name) = .Item(oProperty.Name)
+                Next
+                .cfgCapsLockNagged = True
+                .Save()
+            End If
+        End With
         Dim oMain As FrmMain = C64PrgGen.My.MyProject.Forms.FrmMain
         If Not oMain.Visible Then oMain.Show()
         ' Keep the pointer off the windows, so that no hover handler runs in the middle of a test.
@@ -72,15 +82,68 @@ Public Module TestHelpers
         Return oFound
     End Function
 
-    ''' <summary>Answers the next message box (a modal form of Mono's) by pressing the button with this text.</summary>
-    Public Sub AnswerMessageBox(ByVal action As Action, ByVal szButton As String)
-        AnswerDialog(Of Form)(action, Sub(oBox)
-                                          For Each oControl As Control In oBox.Controls
-                                              If TypeOf oControl Is Button AndAlso oControl.Text.Replace("&", "") = szButton Then
-                                                  DirectCast(oControl, Button).PerformClick()
-                                              End If
-                                          Next
-                                      End Sub)
+    ''' <summary>Runs action; when a visible form whose type is named szKind opens, calls answer with it.</summary>
+    Public Function AnswerForm(ByVal action As Action, ByVal szKind As String, ByVal answer As Action(Of Form)) As Form
+        Dim oFound As Form = Nothing
+        Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler oTimer.Tick, Sub()
+                                    For Each oForm As Form In Application.OpenForms
+                                        If oForm.GetType().Name = szKind AndAlso oForm.Visible AndAlso oFound Is Nothing Then
+                                            oFound = oForm
+                                            oTimer.Stop()
+                                            answer(oForm)
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+        oTimer.Start()
+        Try
+            action()
+        Finally
+            oTimer.Stop()
+            oTimer.Dispose()
+        End Try
+        Return oFound
+    End Function
+
+    ''' <summary>Presses the button of oForm (at any depth) whose text without "&amp;" is szButton.</summary>
+    Public Sub Press(ByVal oForm As Form, ByVal szButton As String)
+        For Each oButton As Button In AllControls(oForm).OfType(Of Button)().ToList()
+            If oButton.Text.Replace("&", "") = szButton Then oButton.PerformClick() : Return
+        Next
+    End Sub
+
+    Private Function AllControls(ByVal oParent As Control) As IEnumerable(Of Control)
+        Return oParent.Controls.Cast(Of Control)().SelectMany(Function(o) {o}.Concat(AllControls(o)))
+    End Function
+
+    ''' <summary>Presses szButton on the message box that action shows; False if none showed.</summary>
+    Public Function AnswerBox(ByVal action As Action, ByVal szButton As String) As Boolean
+        Return AnswerForm(action, "MessageBoxForm", Sub(oForm) Press(oForm, szButton)) IsNot Nothing
+    End Function
+
+    ''' <summary>Answers the Open or Save file dialog that action shows with the file szPath.</summary>
+    Public Sub AnswerFileDialog(ByVal action As Action, ByVal szPath As String)
+        Dim oDialog As Form = AnswerForm(action, "DialogForm", Sub(oForm)
+                                                                   AllControls(oForm).OfType(Of ComboBox)().First(Function(o) o.GetType() Is GetType(ComboBox) AndAlso o.DropDownStyle = ComboBoxStyle.DropDown).Text = szPath
+                                                                   DirectCast(oForm.AcceptButton, Button).PerformClick()
+                                                               End Sub)
+        Assert.NotNull(oDialog)
+    End Sub
+
+    ''' <summary>Presses a mouse button at (nX, nY) on a control, as a click there does.</summary>
+    Public Sub MouseAt(ByVal oControl As Control, ByVal eButton As MouseButtons, ByVal nX As Integer, ByVal nY As Integer)
+        Raise(oControl, "OnMouseDown", New MouseEventArgs(eButton, 1, nX, nY, 0))
+    End Sub
+
+    ''' <summary>Clicks a control that has no PerformClick, such as a PictureBox.</summary>
+    Public Sub ClickOn(ByVal oControl As Control)
+        Raise(oControl, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Private Sub Raise(ByVal oControl As Control, ByVal szMethod As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(szMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oControl, {e})
+        Application.DoEvents()
     End Sub
 
 End Module
