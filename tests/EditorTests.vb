@@ -177,7 +177,7 @@ Public Class EditorTests
     ''' <summary>Puts the caret at nPos and clicks the text box, as a user's click there does.</summary>
     Private Sub ClickText(ByVal oText As TextBox, ByVal nPos As Integer)
         oText.Select(nPos, 0)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oText, {EventArgs.Empty})
+        ClickControl(oText)
     End Sub
 
     <Fact>
@@ -273,6 +273,11 @@ Public Module EditorDialogs
         End Try
         Return oFound
     End Function
+
+    ''' <summary>Raises the Click event of oControl, as a mouse click on it does (even where it is hidden).</summary>
+    Public Sub ClickControl(ByVal oControl As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oControl, {EventArgs.Empty})
+    End Sub
 
     ''' <summary>Presses the button of oForm whose text (without "&amp;") is szButton.</summary>
     Public Sub Press(ByVal oForm As Form, ByVal szButton As String)
