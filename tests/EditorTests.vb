@@ -45,7 +45,7 @@ Public Class EditorTests
             Assert.Equal(oCase.Item3, Editor(oMain).txtProgram.Text)
             Assert.Equal(szPath, Editor(oMain).Text)
             Assert.Contains("Loaded file """ & szPath & """", oMain.txtTrace.Text)
-            Assert.Equal(szPath, RecentFiles(oMain)(0))
+            Assert.Equal(szPath, RecentItems(oMain)(0).Tag)
         Next
     End Sub
 
@@ -89,10 +89,10 @@ Public Class EditorTests
         AnswerFileDialog(Sub() Click(oMain.BASICFileToolStripMenuItem), szOther)
         Editor(oMain).Dispose()
         Editor(oMain).Dispose()
-        Click(RecentItem(oMain, szBas))
+        Click(RecentItems(oMain).First(Function(o) szBas.Equals(o.Tag)))
         Assert.Equal("BASIC", Editor(oMain).m_szProgType)
         Assert.Equal("10 END", Editor(oMain).txtProgram.Text)
-        AnswerDialog(Of dlgConfirmFileType)(Sub() Click(RecentItem(oMain, szOther)),
+        AnswerDialog(Of dlgConfirmFileType)(Sub() Click(RecentItems(oMain).First(Function(o) szOther.Equals(o.Tag))),
                                             Sub(oDlg)
                                                 oDlg.rbAssy.Checked = True
                                                 oDlg.OK_Button.PerformClick()
@@ -212,22 +212,17 @@ Public Class EditorTests
         Assert.True(oEditor.IsDisposed)
     End Sub
 
-    ''' <summary>The recent files of the File menu, newest first.</summary>
-    Private Function RecentItem(ByVal oMain As FrmMain, ByVal szPath As String) As ToolStripItem
-        Return oMain.FileToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).First(Function(o) szPath.Equals(o.Tag))
-    End Function
-
-    ''' <summary>The recent files of the File menu, newest first.</summary>
-    Private Function RecentFiles(ByVal oMain As FrmMain) As String()
-        Return oMain.FileToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).
-            Where(Function(o) TypeOf o.Tag Is String).Select(Function(o) CStr(o.Tag)).ToArray()
+    ''' <summary>The recent files' items of the File menu, newest first.</summary>
+    Private Function RecentItems(ByVal oMain As FrmMain) As ToolStripItem()
+        Return oMain.FileToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Where(Function(o) TypeOf o.Tag Is String).ToArray()
     End Function
 
 End Class
 
 ''' <summary>
-''' Answers Mono's modal forms that TestHelpers cannot find by type: the file dialogs
-''' ("DialogForm") and message boxes ("MessageBoxForm").
+''' The main window without the caps lock reminder, clicks on controls, and answers to Mono's modal
+''' forms that TestHelpers cannot find by type: the file dialogs ("DialogForm") and message boxes
+''' ("MessageBoxForm").
 ''' </summary>
 Public Module EditorDialogs
 
