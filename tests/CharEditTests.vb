@@ -10,9 +10,9 @@ Public Class CharEditTests
     ''' <summary>Opens the character editor from oItem (a Tools menu item); edit works in it, then OK.</summary>
     Private Sub Edit(ByVal oItem As ToolStripItem, ByVal edit As Action(Of dlgCharEdit))
         Using oEditor As Form = AnswerDialog(Of dlgCharEdit)(Sub() Click(oItem), Sub(oEdit)
-                                                             edit(oEdit)
-                                                             oEdit.OK_Button.PerformClick()
-                                                         End Sub)
+                                                                            edit(oEdit)
+                                                                            oEdit.OK_Button.PerformClick()
+                                                                        End Sub)
         End Using
     End Sub
 

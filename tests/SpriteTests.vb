@@ -10,9 +10,9 @@ Public Class SpriteTests
     ''' <summary>Opens the sprite editor from the main window's Tools menu; edit works in it, then OK.</summary>
     Private Sub EditFromMainMenu(ByVal oMain As FrmMain, ByVal edit As Action(Of dlgSpriteEdit))
         Using oEditor As Form = AnswerDialog(Of dlgSpriteEdit)(Sub() Click(oMain.SpriteToolStripMenuItem), Sub(oEdit)
-                                                                                     edit(oEdit)
-                                                                                     oEdit.OK_Button.PerformClick()
-                                                                                 End Sub)
+                                                                                                    edit(oEdit)
+                                                                                                    oEdit.OK_Button.PerformClick()
+                                                                                                End Sub)
         End Using
     End Sub
 
