@@ -45,19 +45,15 @@ Public Class CMemory
 
 
     ''' <summary>
-    ''' Copies the inclusive range one byte at a time in ascending order. An end before the start
-    ''' copies nothing. The destination plus the range length must stay within 65535, or the array
-    ''' index throws.
+    ''' Copies the inclusive range as a whole, so an overlapping destination gets the original bytes.
+    ''' An end before the start copies nothing. The destination plus the range length must stay
+    ''' within 65535, or Array.Copy throws.
     ''' </summary>
     Public Function Copy(ByVal nStartAddress As Integer, ByVal nEndAddress As Integer, ByVal nDestAddress As Integer) As Integer
-        Dim nIndex As Integer
         Dim nReturn As Integer
 
 
-        For nIndex = nStartAddress To nEndAddress
-            m_byRAM(nDestAddress) = m_byRAM(nIndex)
-            nDestAddress += 1
-        Next
+        Array.Copy(m_byRAM, nStartAddress, m_byRAM, nDestAddress, Math.Max(0, nEndAddress - nStartAddress + 1))
 
         Updated = True
         Return nReturn

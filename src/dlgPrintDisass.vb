@@ -1,6 +1,13 @@
-' PENDING: placeholder, to be completed
+''' <summary>
+''' dlgPrintMemory for the disassembly window, whose lines may start at any address.
+''' </summary>
 Public Class dlgPrintDisass
-    Inherits System.Windows.Forms.Form
-    Public m_szStartAddress As String
-    Public m_szEndAddress As String
+    Inherits dlgPrintMemory
+
+    Public Sub New()
+        MyBase.New()
+        m_nStep = 1
+        Me.Text = "Print Disassembly"
+    End Sub
+
 End Class

@@ -27,4 +27,12 @@ Public Module modGenLib
         Return bOK
     End Function
 
+    ''' <summary>
+    ''' Reads a start and an end address (decimal or $hex); the end may not lie before the start.
+    ''' </summary>
+    Public Function GetRange(ByVal txtStart As TextBox, ByVal txtEnd As TextBox, ByRef nStart As Integer, ByRef nEnd As Integer) As Boolean
+        Return GetNumber(txtStart.Text, 0, 65535, "Enter a valid start address (0-65535)", nStart) AndAlso
+               GetNumber(txtEnd.Text, nStart, 65535, "Enter a valid end address (start address-65535)", nEnd)
+    End Function
+
 End Module
