@@ -1,7 +1,7 @@
 Partial Class frmProgram
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents txtProgram As System.Windows.Forms.TextBox
+    Friend WithEvents txtProgram As ProgramTextBox
     Friend WithEvents MenuStripProgram As System.Windows.Forms.MenuStrip
     Friend WithEvents ToolStripMenuItemEdit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemUndo As System.Windows.Forms.ToolStripMenuItem

@@ -8,7 +8,7 @@ Partial Class frmProgram
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmProgram))
-        Me.txtProgram = New System.Windows.Forms.TextBox
+        Me.txtProgram = New ProgramTextBox
         Me.MenuStripProgram = New System.Windows.Forms.MenuStrip
         Me.ToolStripMenuItemEdit = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItemUndo = New System.Windows.Forms.ToolStripMenuItem

@@ -9,7 +9,9 @@ Partial Public Module Constants
     Private Const EM_GETFIRSTVISIBLELINE As Integer = 206
 
     Private Function FirstVisibleLine(ByVal tb As TextBoxBase) As Integer
-        Return tb.GetLineFromCharIndex(tb.GetCharIndexFromPosition(New Point(1, 1)))
+        ' Counted from 0, as Windows does (Mono's GetLineFromCharIndex counts from 1).
+        Dim nIndex As Integer = Math.Min(Math.Max(tb.GetCharIndexFromPosition(New Point(1, 1)), 0), tb.TextLength)
+        Return tb.Text.Substring(0, nIndex).Split(ControlChars.Lf).Length - 1
     End Function
 
     ''' <summary>The first visible line of the text box for the vertical bar (1), else 0.</summary>
@@ -38,7 +40,7 @@ Partial Public Module Constants
     Private Sub ScrollToLine(ByVal tb As TextBoxBase, ByVal nLine As Integer)
         Dim nSelStart As Integer = tb.SelectionStart
         Dim nSelLength As Integer = tb.SelectionLength
-        Dim nLast As Integer = tb.GetLineFromCharIndex(tb.TextLength)
+        Dim nLast As Integer = tb.Lines.Length - 1
         ' Show the last line first, then the wanted one, so that it comes to the top.
         tb.Select(tb.TextLength, 0)
         tb.ScrollToCaret()

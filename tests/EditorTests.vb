@@ -120,17 +120,17 @@ Public Class EditorTests
         Assert.Equal("10 PRINT", oEditor.txtProgram.Text)
     End Sub
 
-    <Fact(Skip:="Mono's TextBox.GetLineFromCharIndex counts lines from 1, Windows' from 0: the lines are off by one")>
+    <Fact>
     Public Sub CommentAndUncommentSelectionInBasicAndAssembler()
         Dim oMain As FrmMain = MainWindow()
-        C64PrgGen.My.Settings.cfgSmartComment = True
         Click(oMain.BASICProgramToolStripMenuItem)
         Dim oEditor As frmProgram = Editor(oMain)
+        ' Set after the window opens, since a new window reloads the saved settings.
+        C64PrgGen.My.Settings.cfgSmartComment = True
         oEditor.txtProgram.Text = "10 PRINT" & vbCrLf & "20 END"
         oEditor.txtProgram.Select(0, 12)
         Click(oEditor.ToolStripMenuItemCommentSel)
         Assert.Equal({"10 REM PRINT", "20 REM END"}, oEditor.txtProgram.Lines.Take(2))
-        oEditor.txtProgram.Select(0, 16)
         Click(oEditor.ToolStripMenuItemUnCommentSel)
         Assert.Equal({"10 PRINT", "20 END"}, oEditor.txtProgram.Lines.Take(2))
         Click(oMain.AssemblerProgramToolStripMenuItem)

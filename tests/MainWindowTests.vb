@@ -36,4 +36,16 @@ Public Class MainWindowTests
         DeleteSetting(szApp)
     End Sub
 
+    <Fact>
+    Public Sub SavedSettingsKeepTheOnesNotChanged()
+        With C64PrgGen.My.Settings
+            .Reload()
+            .cfgCapsLockNagged = True
+            .Save()
+            .Reload()
+            Assert.Equal("C64 Program Generator", .cfgAppName)
+            Assert.Equal(36, .cfgScreenCodeStrings.Count)
+        End With
+    End Sub
+
 End Class

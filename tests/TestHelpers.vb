@@ -26,17 +26,11 @@ Public Module TestHelpers
     Public Function MainWindow() As FrmMain
         Dim szFolder As String = TestFolder
         ' The caps lock reminder of the first BASIC window would wait for a click. A new editor
-        ' window reloads the saved settings, so it is saved; Mono's Save writes settings that were
-        ' never read as blanks, so all are read first.
-        With C64PrgGen.My.Settings
-            If Not .cfgCapsLockNagged Then
-                For Each oProperty As Configuration.SettingsProperty In .Properties
-                    .Item(oProperty.Name) = .Item(oProperty.Name)
-                Next
-                .cfgCapsLockNagged = True
-                .Save()
-            End If
-        End With
+        ' window reloads the saved settings, so it is saved.
+        If Not C64PrgGen.My.Settings.cfgCapsLockNagged Then
+            C64PrgGen.My.Settings.cfgCapsLockNagged = True
+            C64PrgGen.My.Settings.Save()
+        End If
         Dim oMain As FrmMain = C64PrgGen.My.MyProject.Forms.FrmMain
         If Not oMain.Visible Then oMain.Show()
         ' Keep the pointer off the windows, so that no hover handler runs in the middle of a test.

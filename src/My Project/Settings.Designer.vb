@@ -16,6 +16,17 @@ Namespace My
             End Get
         End Property
 
+        ''' <summary>
+        ''' Saves the settings. Mono's provider writes a setting that was never set as an empty value,
+        ''' so each one is set to itself first.
+        ''' </summary>
+        Public Overrides Sub Save()
+            For Each oProperty As Global.System.Configuration.SettingsProperty In Me.Properties
+                Me(oProperty.Name) = Me(oProperty.Name)
+            Next
+            MyBase.Save()
+        End Sub
+
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("True")> _
         Public Property cfbGenData() As Boolean
