@@ -75,7 +75,7 @@ Public Class OptionsTests
         C64PrgGen.My.Settings.cfgScreenCodeStrings = oNames
         C64PrgGen.My.Settings.Save()
         ' PRINT is token 153; the quoted screen code follows.
-        Assert.Equal(New Byte() {153, 32, 34, 147, 34}, oMain.m_oMemory.m_byRAM.Skip(2054).Take(5).ToArray())
+        Assert.Equal(New Byte() {153, 32, 34, 147, 34}, oMain.m_oMemory.m_byRAM.Skip(2053).Take(5).ToArray())
     End Sub
 
 End Class

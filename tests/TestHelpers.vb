@@ -14,6 +14,13 @@ Public Module TestHelpers
             If m_szFolder Is Nothing Then
                 ' An exception in a window's handler fails the test instead of opening Mono's error dialog.
                 Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
+                ' Windows left open are disposed before the test domain unloads: Mono's finalizer of a
+                ' control's double buffer throws when it runs at unload.
+                AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                                     For Each oForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                                                         oForm.Dispose()
+                                                                     Next
+                                                                 End Sub
                 m_szFolder = Path.Combine(Path.GetTempPath(), "c64prggen-tests-" & Process.GetCurrentProcess().Id)
                 Directory.CreateDirectory(m_szFolder)
                 Environment.CurrentDirectory = m_szFolder
