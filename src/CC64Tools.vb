@@ -165,6 +165,7 @@ Public Class CC64Tools
 
     ''' <summary>One line in the case of nCaseOpts, its strings and comments kept.</summary>
     Private Function ChangeCase(ByVal szLine As String, ByVal nCaseOpts As Integer, ByVal bBasic As Boolean) As String
+        Dim szCased As String = If(nCaseOpts = 1, szLine.ToUpper(), If(nCaseOpts = 2, szLine.ToLower(), szLine))
         Dim szResult As New System.Text.StringBuilder
         Dim chQuote As Char = Nothing
         Dim n As Integer
@@ -176,14 +177,15 @@ Public Class CC64Tools
             ElseIf szLine(n) = """" Or (szLine(n) = "'" And Not bBasic) Then
                 chQuote = szLine(n)
                 szResult.Append(szLine(n))
-            ElseIf (bBasic And Mid(szLine, n + 1, 3) = "REM") Or (szLine(n) = ";" And Not bBasic) Then
+            ElseIf bBasic And Mid(szLine, n + 1, 3) = "REM" Then
+                ' The keyword takes the case, its text stays
+                szResult.Append(szCased, n, 3)
+                n += 3
                 Exit For
-            ElseIf nCaseOpts = 1 Then
-                szResult.Append(Char.ToUpper(szLine(n)))
-            ElseIf nCaseOpts = 2 Then
-                szResult.Append(Char.ToLower(szLine(n)))
+            ElseIf szLine(n) = ";" And Not bBasic Then
+                Exit For
             Else
-                szResult.Append(szLine(n))
+                szResult.Append(szCased(n))
             End If
         Next
 

@@ -8,8 +8,8 @@ Public Class dlgProgStats
     Public m_nEndAddress As Integer
 
     Private Sub dlgProgStats_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lblStartAddress.Text = m_nStartAddress & " ($" & Hex(m_nStartAddress) & ")"
-        lblEndAddress.Text = m_nEndAddress & " ($" & Hex(m_nEndAddress) & ")"
+        lblStartAddress.Text = m_nStartAddress & " ($" & Hex(m_nStartAddress).PadLeft(4, "0"c) & ")"
+        lblEndAddress.Text = m_nEndAddress & " ($" & Hex(m_nEndAddress).PadLeft(4, "0"c) & ")"
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click

@@ -8,12 +8,14 @@ Imports System.IO
 Module Emulator
 
     Function Main(ByVal szArgs() As String) As Integer
-        If szArgs.Length = 0 OrElse Not File.Exists(szArgs(szArgs.Length - 1)) Then
-            Console.Error.WriteLine("No .prg file given")
+        ' The program joins the temp folder and the file name with "\"
+        Dim szFile As String = If(szArgs.Length = 0, "", szArgs(szArgs.Length - 1).Replace("\"c, Path.DirectorySeparatorChar))
+        If Not File.Exists(szFile) Then
+            Console.Error.WriteLine("No .prg file: " & szFile)
             Return 1
         End If
 
-        Dim szFile As String = Path.GetFullPath(szArgs(szArgs.Length - 1))
+        szFile = Path.GetFullPath(szFile)
         Dim byPrg() As Byte = File.ReadAllBytes(szFile)
         If byPrg.Length < 2 Then
             Console.Error.WriteLine(szFile & " is not a .prg file")
