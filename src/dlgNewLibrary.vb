@@ -1,8 +1,52 @@
-' PENDING: placeholder, to be completed
+''' <summary>
+''' Asks for a new library's name, start address and var block address (decimal or $hex). The
+''' caller reads m_szName, m_nStartAddress and m_nVarBlockAddress after ShowDialog returns OK.
+''' </summary>
 Public Class dlgNewLibrary
-    Inherits System.Windows.Forms.Form
+
     Public m_szName As String
     Public m_nStartAddress As Integer
     Public m_nVarBlockAddress As Integer
-    Friend WithEvents txtLibName As New TextBox
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Dim szName As String = Trim(txtLibName.Text)
+        Dim nStartAddress, nVarBlockAddress As Integer
+
+        ' The name is one word: the save and USELIB lines split on spaces.
+        If szName = "" Or InStr(szName, " ") > 0 Then
+            MessageBox.Show("Enter a library name (one word)", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
+        ' A BASIC program holds the library from 2049 on (CC64Prg.LoadLibrary).
+        Try
+            nStartAddress = cLibrary.GetValue(txtStartAddress.Text)
+        Catch ex As Exception
+            nStartAddress = -1
+        End Try
+        If nStartAddress < 2049 Or nStartAddress > 65535 Then
+            MessageBox.Show("Enter a valid start address (2049-65535)", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
+        Try
+            nVarBlockAddress = cLibrary.GetValue(txtVarBlockAddress.Text)
+        Catch ex As Exception
+            nVarBlockAddress = -1
+        End Try
+        If nVarBlockAddress < 0 Or nVarBlockAddress > 65535 Then
+            MessageBox.Show("Enter a valid var block address (0-65535)", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
+
+        m_szName = szName
+        m_nStartAddress = nStartAddress
+        m_nVarBlockAddress = nVarBlockAddress
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
 End Class
