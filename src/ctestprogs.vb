@@ -397,7 +397,7 @@ Public Class CTestProgs
                 m_txtProgram.Text &= "          PHP ; 08" & vbCrLf
                 m_txtProgram.Text &= "          PLA ; 68" & vbCrLf
                 m_txtProgram.Text &= "          PLP ; 28" & vbCrLf
-                m_txtProgram.Text &= "          RTI ; 4D" & vbCrLf
+                m_txtProgram.Text &= "          RTI ; 40" & vbCrLf
                 m_txtProgram.Text &= "          RTS ; 60" & vbCrLf
                 m_txtProgram.Text &= "          SEC ; 38" & vbCrLf
                 m_txtProgram.Text &= "          SED ; F8" & vbCrLf
@@ -490,14 +490,14 @@ Public Class CTestProgs
                 ' The label loop is defined on the first branch, so every branch here targets that
                 ' address. Each branch is two bytes and its offset counts from the next
                 ' instruction, so BCC loop branches by -2 and BCS loop by -4 from there.
-                m_txtProgram.Text &= "loop      BCC loop ; 90 00 10" & vbCrLf
-                m_txtProgram.Text &= "          BCS loop ; B0 00 10" & vbCrLf
-                m_txtProgram.Text &= "          BEQ loop ; F0 00 10" & vbCrLf
-                m_txtProgram.Text &= "          BMI loop ; 30 00 10" & vbCrLf
-                m_txtProgram.Text &= "          BNE loop ; D0 00 10" & vbCrLf
-                m_txtProgram.Text &= "          BPL loop ; 10 00 10" & vbCrLf
-                m_txtProgram.Text &= "          BVC loop ; 50 00 10" & vbCrLf
-                m_txtProgram.Text &= "          BVS loop ; 70 00 10" & vbCrLf
+                m_txtProgram.Text &= "loop      BCC loop ; 90 FE" & vbCrLf
+                m_txtProgram.Text &= "          BCS loop ; B0 FC" & vbCrLf
+                m_txtProgram.Text &= "          BEQ loop ; F0 FA" & vbCrLf
+                m_txtProgram.Text &= "          BMI loop ; 30 F8" & vbCrLf
+                m_txtProgram.Text &= "          BNE loop ; D0 F6" & vbCrLf
+                m_txtProgram.Text &= "          BPL loop ; 10 F4" & vbCrLf
+                m_txtProgram.Text &= "          BVC loop ; 50 F2" & vbCrLf
+                m_txtProgram.Text &= "          BVS loop ; 70 F0" & vbCrLf
                 m_txtProgram.Text &= vbCrLf
                 m_txtProgram.Text &= "          ; accumulator" & vbCrLf
                 ' The accumulator forms take no operand at all.
@@ -508,7 +508,7 @@ Public Class CTestProgs
 
             Case "TESTMC4"
                 m_txtProgram.Text = "*=$C000" & vbCrLf
-                m_txtProgram.Text &= "      LDA mem2  ;   - X = CBM ASCII of " & Chr(34) & "A" & Chr(34) & vbCrLf
+                m_txtProgram.Text &= "      LDX mem2  ;   - X = CBM ASCII of " & Chr(34) & "A" & Chr(34) & vbCrLf
                 m_txtProgram.Text &= "loop  TXA       ;   - A = X" & vbCrLf
                 m_txtProgram.Text &= "      JSR $FFD2 ;   - print character" & vbCrLf
                 m_txtProgram.Text &= "      INX       ;   - bump count" & vbCrLf
