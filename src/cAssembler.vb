@@ -134,8 +134,43 @@ Public Class cAssembler
         Return 0
     End Function
 
-    ''' <summary>Fills in by E (libraries).</summary>
+    ''' <summary>
+    ''' Assembles the active library window (line 1 "CreateLibrary name") into cfgLibPath\name.bin,
+    ''' its bytes from the start address with no load address, and name.def, the definition
+    ''' cLibrary reads: the name, the start, the var block and each label of the code (a procedure).
+    ''' </summary>
     Public Sub AssembleLibrary(ByVal szMode As String)
+        Dim szLines() As String = DirectCast(FrmMain.ActiveMdiChild, frmProgram).txtProgram.Lines
+        Dim szName() As String = szLines(0).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+
+        If My.Settings.cfgClearStatus = True Then
+            FrmMain.oTrace.Clear()
+        End If
+        If szName.Length <> 2 OrElse szName(0) <> "CreateLibrary" Then
+            FrmMain.oTrace.TraceError("Line 1 must be: CreateLibrary name")
+            Return
+        End If
+        FrmMain.oTrace.Trace("Assembling library " & szName(1) & "...")
+        ' The CreateLibrary line is no 6502 code.
+        szLines(0) = ""
+        If AssembleLines(szLines) <> 0 Then
+            FrmMain.oTrace.Trace(m_nErrors & " error(s), nothing generated")
+            Return
+        End If
+
+        Dim szPath As String = My.Settings.cfgLibPath & "\" & szName(1)
+        File.WriteAllBytes(szPath & ".bin", m_byMem.Skip(m_nStartAddress).Take(m_nEndAddress - m_nStartAddress).ToArray())
+        Dim szDef As String = "CreateLibrary " & szName(1) & vbCrLf & "*=$" & Hex(m_nStartAddress) & vbCrLf
+        If m_oLabels.Contains("varblock") Then
+            szDef &= "varblock = $" & Hex(DirectCast(m_oLabels("varblock"), cLabel).GetAddress) & vbCrLf
+        End If
+        For Each oLabel As cLabel In m_oLabels
+            If oLabel.GetAddress >= m_nStartAddress And oLabel.GetAddress < m_nEndAddress Then
+                szDef &= oLabel.GetLabel & " = $" & Hex(oLabel.GetAddress) & vbCrLf
+            End If
+        Next
+        File.WriteAllText(szPath & ".def", szDef)
+        FrmMain.oTrace.Trace("Generated library " & szPath & ".bin")
     End Sub
 
     ''' <summary>Shows the BASIC loader of the last "prg" assembly in frmPreview.</summary>

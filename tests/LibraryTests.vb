@@ -86,6 +86,18 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Public Sub GenerateWritesTheCodeAndTheDefinition()
+        Dim oMain As FrmMain = MainWindow()
+        Dim szFolder As String = LibFolder()
+        Dim oChild As frmProgram = NewLibraryWindow(oMain)
+        oChild.txtProgram.AppendText("clear   lda #0" & vbCrLf & "        rts" & vbCrLf & "plot    lda varblock" & vbCrLf & "        sta 53280" & vbCrLf & "        rts" & vbCrLf)
+        Click(oChild.GenerateToolStripMenuItem)
+        Assert.Equal(New Byte() {&HA9, 0, &H60, &HAD, 0, &HC3, &H8D, &H20, &HD0, &H60}, File.ReadAllBytes(Path.Combine(szFolder, "gfx.bin")))
+        Assert.Equal("CreateLibrary gfx" & vbCrLf & "*=$C000" & vbCrLf & "varblock = $C300" & vbCrLf & "clear = $C000" & vbCrLf & "plot = $C003" & vbCrLf,
+                     File.ReadAllText(Path.Combine(szFolder, "gfx.def")))
+    End Sub
+
+    <Fact>
     Public Sub SaveWritesTheLibraryFile()
         Dim oMain As FrmMain = MainWindow()
         Dim szFolder As String = LibFolder()
