@@ -24,10 +24,6 @@ Public Class LibraryTests
         C64PrgGen.My.Settings.cfgLibPath = szPath
         C64PrgGen.My.Settings.cfgUseVarBlockVar = bUseVarBlockVar
         C64PrgGen.My.Settings.cfgSaveBASICRam = bSaveBASICRam
-        ' Mono saves a setting that was never read as empty: read them all first.
-        For Each oProperty As Configuration.SettingsProperty In C64PrgGen.My.Settings.Properties
-            C64PrgGen.My.Settings(oProperty.Name) = C64PrgGen.My.Settings(oProperty.Name)
-        Next
         C64PrgGen.My.Settings.Save()
         Return szPath
     End Function
@@ -56,21 +52,7 @@ Public Class LibraryTests
         Click(oMain.BASICProgramToolStripMenuItem)
         Dim oChild As frmProgram = DirectCast(oMain.ActiveMdiChild, frmProgram)
         oChild.txtProgram.Text = szProgram
-        ' Mono's save dialog: type the name, press Save.
-        Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler oTimer.Tick, Sub()
-                                    For Each oForm As Form In Application.OpenForms
-                                        If oForm.GetType().Name = "DialogForm" Then
-                                            oTimer.Stop()
-                                            oForm.Controls.OfType(Of ComboBox)().First(Function(o) o.DropDownStyle = ComboBoxStyle.DropDown).Text = szFile
-                                            oForm.Controls.OfType(Of Button)().First(Function(o) o.Text = "Save").PerformClick()
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        oTimer.Start()
-        Click(oChild.ToFileToolStripMenuItem)
-        oTimer.Dispose()
+        AnswerFileDialog(Sub() Click(oChild.ToFileToolStripMenuItem), szFile)
         oChild.m_bEdited = False
         oChild.Close()
         Return If(File.Exists(szFile), File.ReadAllBytes(szFile), Nothing)

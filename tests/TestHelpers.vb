@@ -123,14 +123,13 @@ Public Module TestHelpers
         Return AnswerForm(action, "MessageBoxForm", Sub(oForm) Press(oForm, szButton)) IsNot Nothing
     End Function
 
-    ''' <summary>Answers the Open or Save file dialog that action shows with the file szPath.</summary>
-    Public Sub AnswerFileDialog(ByVal action As Action, ByVal szPath As String)
-        Dim oDialog As Form = AnswerForm(action, "DialogForm", Sub(oForm)
+    ''' <summary>Answers the Open or Save file dialog that action shows with the file szPath; False if none showed.</summary>
+    Public Function AnswerFileDialog(ByVal action As Action, ByVal szPath As String) As Boolean
+        Return AnswerForm(action, "DialogForm", Sub(oForm)
                                                                    AllControls(oForm).OfType(Of ComboBox)().First(Function(o) o.GetType() Is GetType(ComboBox) AndAlso o.DropDownStyle = ComboBoxStyle.DropDown).Text = szPath
                                                                    DirectCast(oForm.AcceptButton, Button).PerformClick()
-                                                               End Sub)
-        Assert.NotNull(oDialog)
-    End Sub
+                                                               End Sub) IsNot Nothing
+    End Function
 
     ''' <summary>Presses a mouse button at (nX, nY) on a control, as a click there does.</summary>
     Public Sub MouseAt(ByVal oControl As Control, ByVal eButton As MouseButtons, ByVal nX As Integer, ByVal nY As Integer)
