@@ -1,11 +1,24 @@
-' PENDING: placeholder, to be completed
+''' <summary>A NAME = value line of assembler text, as the editor's tooltip looks values up.</summary>
 Public Class cAsmVar
+
+    Private m_szVar As String
+    Private m_szValue As String
+
     Public Sub New(ByVal szVar As String, ByVal szValue As String)
+        m_szVar = szVar
+        m_szValue = szValue
     End Sub
-    Public Function GetVarname() As String
-        Return ""
-    End Function
-    Public Function GetValue() As String
-        Return ""
-    End Function
+
+    Public ReadOnly Property GetVarname() As String
+        Get
+            Return m_szVar
+        End Get
+    End Property
+
+    Public ReadOnly Property GetValue() As String
+        Get
+            Return m_szValue
+        End Get
+    End Property
+
 End Class

@@ -540,7 +540,7 @@ Public Class cAssembler
         Return -1
     End Function
 
-    Private Shared Function StripComment(ByVal szLine As String) As String
+    Friend Shared Function StripComment(ByVal szLine As String) As String
         Dim nPos As Integer = FindOutsideQuotes(szLine, ";"c)
         Return If(nPos < 0, szLine, szLine.Substring(0, nPos))
     End Function
@@ -575,7 +575,7 @@ Public Class cAssembler
     End Function
 
     ''' <summary>Takes the first word off szRest (spaces and tabs separate words).</summary>
-    Private Shared Function NextWord(ByRef szRest As String) As String
+    Friend Shared Function NextWord(ByRef szRest As String) As String
         Dim szWord As String
         szRest = szRest.TrimStart(" "c, CChar(vbTab))
         Dim nPos As Integer = szRest.IndexOfAny({" "c, CChar(vbTab)})
