@@ -189,4 +189,27 @@ Public Class AssemblerTests
         Next
     End Sub
 
+    ''' <summary>Raises a protected event method of a control as Windows would.</summary>
+    Private Sub Raise(ByVal oControl As Control, ByVal szMethod As String, ByVal oArgs As EventArgs)
+        GetType(Control).GetMethod(szMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oControl, {oArgs})
+    End Sub
+
+    ''' <summary>Enter's auto-indent (ReformatLine) lays directive lines out with ContainsDirective. Mono's
+    ''' GetLineFromCharIndex puts the caret at a line's end on the next line, so the key itself is not driven.</summary>
+    <Fact>
+    Public Sub DirectiveLinesAreLaidOutInColumns()
+        Assert.Equal("msg" & vbTab & "TEXT" & vbTab & "'a b'", AssemblerFunctions.ContainsDirective("msg TEXT 'a b'"))
+        Assert.Equal(vbTab & "byte" & vbTab & "1, 2", AssemblerFunctions.ContainsDirective("byte 1, 2"))
+        Assert.Equal("##NODIRECTIVES##", AssemblerFunctions.ContainsDirective("loop lda #1"))
+    End Sub
+
+    <Fact>
+    Public Sub HoveringNumberShowsItsValues()
+        Dim oWin As frmProgram = NewAsm(vbTab & "LDA $C000")
+        C64PrgGen.My.Settings.cfgShowAssyTooltip = True
+        Cursor.Position = oWin.txtProgram.PointToScreen(oWin.txtProgram.GetPositionFromCharIndex(7) + New Drawing.Size(2, 3))
+        Raise(oWin.txtProgram, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 0))
+        Assert.Contains("Dec :49152", oWin.ToolTip1.GetToolTip(oWin.txtProgram))
+    End Sub
+
 End Class
