@@ -371,7 +371,11 @@ Partial Public Class frmProgram
         End If
 
         ASM = New cAssembler
-        ASM.Assemble("AUTOPRGFILE", "")
+        ' No emulator on a program that did not assemble.
+        If ASM.Assemble("AUTOPRGFILE", "") <> 0 Then
+            RestoreSelection(False)
+            Exit Sub
+        End If
 
         Try
             szPrgFullPath = FormTempAutoDirectoryName(szTempDir, szPrgFullPath)

@@ -116,16 +116,24 @@ Public Class AssemblerTests
         Assert.Equal(0, New cAssembler().Assemble("prg", ""))
     End Sub
 
+    ''' <summary>The emulator (here touch, making the file "started") starts only on a program that assembled.</summary>
     <Fact>
     Public Sub GenerateAndLoadWritesAutoPrgAndStartsEmulator()
-        Dim oWin As frmProgram = NewAsm("*=$C000" & vbCrLf & vbTab & "RTS")
+        Dim oWin As frmProgram = NewAsm("*=$C000" & vbCrLf & vbTab & "XYZ")
+        Dim szStarted As String = Path.Combine(TestFolder, "started")
+        File.Delete(szStarted)
         With C64PrgGen.My.Settings
             Dim szOld() As String = {.cfgTempDir, .cfgEmuPath, .cfgEmuParams, .cfgAutoPrg}
-            .cfgTempDir = TestFolder : .cfgEmuPath = "/bin/true" : .cfgEmuParams = "%prg" : .cfgAutoPrg = "auto.prg"
+            .cfgTempDir = TestFolder : .cfgEmuPath = "/usr/bin/touch" : .cfgEmuParams = "started" : .cfgAutoPrg = "auto.prg"
+            Click(oWin.ToolStripMenuItemGetAndLoad)
+            Threading.Thread.Sleep(500)
+            Assert.False(File.Exists(szStarted))
+            oWin.txtProgram.Text = "*=$C000" & vbCrLf & vbTab & "RTS"
             Click(oWin.ToolStripMenuItemGetAndLoad)
             .cfgTempDir = szOld(0) : .cfgEmuPath = szOld(1) : .cfgEmuParams = szOld(2) : .cfgAutoPrg = szOld(3)
         End With
         Assert.Equal(New Byte() {0, &HC0, &H60}, File.ReadAllBytes(Path.Combine(TestFolder, "auto.prg")))
+        Assert.True(Threading.SpinWait.SpinUntil(Function() File.Exists(szStarted), 5000))
     End Sub
 
     <Fact>
