@@ -134,7 +134,7 @@ Public Class cAssembler
         Return 0
     End Function
 
-    ''' <summary>Fills in by E (libraries).</summary>
+    ''' <summary>Assembles a library window's text (LIB).</summary>
     Public Sub AssembleLibrary(ByVal szMode As String)
     End Sub
 
