@@ -1,4 +1,7 @@
-' PENDING: placeholder, to be completed
+''' <summary>
+''' The choices of the Export Binary job of the editor window (frmProgram's
+''' ExportBinaryToolStripMenuItem_Click, which no menu item starts in this version).
+''' </summary>
 Public Class dlgExportBin
     Inherits System.Windows.Forms.Form
     Public FileName As String
