@@ -67,15 +67,24 @@ Public Class cAssembler
     Private m_nPos As Integer
 
     Public Sub New()
+        For Each oInst As cInstruction In Instructions()
+            m_oOpcodes.Add(oInst, oInst.GetMnemonic & " " & oInst.GetAddrMode)
+        Next
+    End Sub
+
+    ''' <summary>Every opcode of the table as a cInstruction (the disassembler lists them too).</summary>
+    Friend Shared Function Instructions() As List(Of cInstruction)
+        Dim oList As New List(Of cInstruction)
         For Each szRow As String In m_szOpcodeTable
             Dim szCols() As String = szRow.Split(" "c)
             For nMode As Integer = 0 To 12
                 If szCols(nMode + 1) <> "--" Then
-                    m_oOpcodes.Add(New cInstruction(szCols(0), Convert.ToByte(szCols(nMode + 1), 16), m_byModeBytes(nMode), nMode), szCols(0) & " " & nMode)
+                    oList.Add(New cInstruction(szCols(0), Convert.ToByte(szCols(nMode + 1), 16), m_byModeBytes(nMode), nMode))
                 End If
             Next
         Next
-    End Sub
+        Return oList
+    End Function
 
     ''' <summary>
     ''' Assembles the active editor window's text. szMode: "PRGFILE" asks for a .prg, "p00FILE" for a
