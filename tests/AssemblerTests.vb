@@ -9,28 +9,6 @@ Public Class AssemblerTests
         Return oWin
     End Function
 
-    ''' <summary>Runs an action that opens a save dialog and saves as szFile, typed into it as a user does.</summary>
-    Private Sub SaveAs(ByVal action As Action, ByVal szFile As String)
-        Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler oTimer.Tick, Sub()
-                                    For Each oForm As Form In Application.OpenForms
-                                        If oForm.Modal Then
-                                            oTimer.Stop()
-                                            AllControls(oForm).OfType(Of ComboBox).First(Function(o) o.DropDownStyle = ComboBoxStyle.DropDown).Text = szFile
-                                            AllControls(oForm).OfType(Of Button).First(Function(o) o.Text.Replace("&", "") = "Save").PerformClick()
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        oTimer.Start()
-        action()
-        oTimer.Dispose()
-    End Sub
-
-    Private Function AllControls(ByVal oParent As Control) As IEnumerable(Of Control)
-        Return oParent.Controls.Cast(Of Control).SelectMany(Function(o) {o}.Concat(AllControls(o)))
-    End Function
-
     ''' <summary>Assembles lines as the window's jobs do; returns the errors, leaves the result in oAsm.</summary>
     Private Function AsmLines(ByVal oAsm As cAssembler, ByVal ParamArray szLines() As String) As Integer
         MainWindow()
@@ -47,7 +25,7 @@ Public Class AssemblerTests
     Public Sub GeneratePrgToFileWritesLoadAddressAndBytes()
         Dim oWin As frmProgram = NewAsm("*=$C000" & vbCrLf & vbTab & "LDA #$01" & vbCrLf & vbTab & "RTS")
         Dim szFile As String = Path.Combine(TestFolder, "tofile.prg")
-        SaveAs(Sub() Click(oWin.ToFileToolStripMenuItem1), szFile)
+        AnswerFileDialog(Sub() Click(oWin.ToFileToolStripMenuItem1), szFile)
         Assert.Equal(New Byte() {&H0, &HC0, &HA9, &H1, &H60}, File.ReadAllBytes(szFile))
     End Sub
 
@@ -55,7 +33,7 @@ Public Class AssemblerTests
     Public Sub GenerateP00WritesPC64Header()
         Dim oWin As frmProgram = NewAsm("*=$C000" & vbCrLf & vbTab & "RTS")
         Dim szFile As String = Path.Combine(TestFolder, "mycode.p00")
-        SaveAs(Sub() Click(oWin.ToolStripMenuItemGenp00), szFile)
+        AnswerFileDialog(Sub() Click(oWin.ToolStripMenuItemGenp00), szFile)
         Dim byHead As Byte() = System.Text.Encoding.ASCII.GetBytes("C64File" & vbNullChar & "MYCODE" & New String(vbNullChar, 12))
         Assert.Equal(byHead.Concat({0, &HC0, &H60}.Select(Function(n) CByte(n))), File.ReadAllBytes(szFile))
     End Sub

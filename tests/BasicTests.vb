@@ -21,36 +21,11 @@ Public Class BasicTests
     ''' <summary>A new editor window of the main window (BASIC unless another New item is given) holding szText.</summary>
     Private Function EditorWindow(ByVal szText As String, Optional ByVal oNewItem As ToolStripMenuItem = Nothing) As frmProgram
         Dim oMain As FrmMain = MainWindow()
-        ' The main window's Load reloads the settings, which brings back the caps lock reminder.
-        MySettings.Default.cfgCapsLockNagged = True
         Click(If(oNewItem, oMain.BASICProgramToolStripMenuItem))
         Dim oChild As frmProgram = DirectCast(oMain.ActiveMdiChild, frmProgram)
         oChild.txtProgram.Text = szText
         Return oChild
     End Function
-
-    ''' <summary>Runs the action and answers the Save As dialog it opens with szFile.</summary>
-    Private Sub AnswerSaveAs(ByVal action As Action, ByVal szFile As String)
-        Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler oTimer.Tick, Sub()
-                                    For Each oForm As Form In Application.OpenForms
-                                        If oForm.Visible AndAlso oForm.Text = "Save As" Then
-                                            oTimer.Stop()
-                                            For Each oControl As Control In oForm.Controls
-                                                If TypeOf oControl Is ComboBox AndAlso DirectCast(oControl, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then oControl.Text = szFile
-                                            Next
-                                            oForm.Controls.OfType(Of Button).First(Function(o) o.Text.Replace("&", "") = "Save").PerformClick()
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        oTimer.Start()
-        Try
-            action()
-        Finally
-            oTimer.Dispose()
-        End Try
-    End Sub
 
     ''' <summary>The program's bytes in the emulated memory from $0800.</summary>
     Private Function Memory(ByVal nLength As Integer) As Byte()
@@ -61,7 +36,7 @@ Public Class BasicTests
     Public Sub GeneratePrgToFileWritesTheTokenisedProgram()
         Dim oChild As frmProgram = EditorWindow(PROGRAM)
         Dim szFile As String = Path.Combine(TestFolder, "hi.prg")
-        AnswerSaveAs(Sub() Click(oChild.ToFileToolStripMenuItem), szFile)
+        AnswerFileDialog(Sub() Click(oChild.ToFileToolStripMenuItem), szFile)
         ' Load address, the program, then the zero pad the program adds
         Assert.Equal(New Byte() {1, 8}.Concat(m_byProgram).Concat(New Byte(6) {}), File.ReadAllBytes(szFile))
     End Sub
