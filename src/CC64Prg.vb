@@ -157,7 +157,7 @@ Public Class CC64Prg
                                         My.Settings.cfgAppName,
                                         MessageBoxButtons.OK,
                                         MessageBoxIcon.Information)
-                                    Return False
+                                    FileName = "##NOFILE##" : Return FileName
                                 End If
                                 bgoing = False
                             End While
@@ -192,7 +192,7 @@ Public Class CC64Prg
                                         My.Settings.cfgAppName,
                                         MessageBoxButtons.OK,
                                         MessageBoxIcon.Information)
-                                    Return False
+                                    FileName = "##NOFILE##" : Return FileName
                                 End If
                             Else
                                 FileName = "##NOFILE##"
