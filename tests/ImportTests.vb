@@ -9,17 +9,12 @@ Public Class ImportTests
     ''' <summary>10 PRINT"HI" as a .prg: load address $0801, link $080B, line 10, tokens, zero ends.</summary>
     Private ReadOnly m_byHello() As Byte = {1, 8, &HB, 8, 10, 0, &H99, 34, 72, 73, 34, 0, 0, 0}
 
-    ''' <summary>The main window; the caps lock reminder is saved as seen, as the window reloads the saved settings.</summary>
+    ''' <summary>The main window; its Load reloads the settings, which brings back the caps lock reminder.</summary>
     Private Function Main() As FrmMain
-        C64PrgGen.My.Settings.Reset()
         Dim oMain As FrmMain = MainWindow()
         C64PrgGen.My.Settings.cfgCapsLockNagged = True
-        For Each oProperty As System.Configuration.SettingsProperty In C64PrgGen.My.Settings.Properties
-            C64PrgGen.My.Settings(oProperty.Name) = C64PrgGen.My.Settings(oProperty.Name)
-        Next
-        C64PrgGen.My.Settings.Save()
         ' Mono disposes the progress bar that generation shows in its finalizer when the test domain
-        ' unloads, after X is gone, and the domain's unload then fails.
+        ' unloads, after the display is gone, and the unload then fails.
         GC.SuppressFinalize(oMain.ToolStripProgressBar1)
         GC.SuppressFinalize(oMain.ToolStripProgressBar1.Control)
         Return oMain
@@ -62,6 +57,8 @@ Public Class ImportTests
 
     ''' <summary>Imports a BASIC file through File > Import > BASIC File and returns the new window's text.</summary>
     Private Function ImportBasic(ByVal oMain As FrmMain, ByVal szName As String) As String
+        ' A window made before has reloaded the settings.
+        C64PrgGen.My.Settings.cfgCapsLockNagged = True
         AnswerFile(Sub() Click(oMain.BASICFileToolStripMenuItem1), szName)
         Return DirectCast(oMain.ActiveMdiChild, frmProgram).txtProgram.Text
     End Function
