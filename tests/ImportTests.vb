@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Import of BASIC programs from .prg, .t64 and .d64 files, of binary files as DATA lines, and the
 ''' D64 images that Create D64 Image and Generate .prg write.
@@ -9,57 +7,9 @@ Public Class ImportTests
     ''' <summary>10 PRINT"HI" as a .prg: load address $0801, link $080B, line 10, tokens, zero ends.</summary>
     Private ReadOnly m_byHello() As Byte = {1, 8, &HB, 8, 10, 0, &H99, 34, 72, 73, 34, 0, 0, 0}
 
-    ''' <summary>The main window; its Load reloads the settings, which brings back the caps lock reminder.</summary>
-    Private Function Main() As FrmMain
-        Dim oMain As FrmMain = MainWindow()
-        C64PrgGen.My.Settings.cfgCapsLockNagged = True
-        ' Mono disposes the progress bar that generation shows in its finalizer when the test domain
-        ' unloads, after the display is gone, and the unload then fails.
-        GC.SuppressFinalize(oMain.ToolStripProgressBar1)
-        GC.SuppressFinalize(oMain.ToolStripProgressBar1.Control)
-        Return oMain
-    End Function
-
-    ''' <summary>
-    ''' Runs the action that shows a window of Mono's own (a file dialog's "DialogForm", a
-    ''' "MessageBoxForm") and answers it when it is open.
-    ''' </summary>
-    Private Sub AnswerMonoForm(ByVal action As Action, ByVal szType As String, ByVal answer As Action(Of Form))
-        Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler oTimer.Tick, Sub()
-                                    For Each oForm As Form In Application.OpenForms
-                                        If oForm.Visible AndAlso oForm.GetType().Name = szType Then
-                                            oTimer.Stop()
-                                            answer(oForm)
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        oTimer.Start()
-        Try
-            action()
-        Finally
-            oTimer.Dispose()
-        End Try
-    End Sub
-
-    ''' <summary>Answers the open or save file dialog the action shows with a file in TestFolder.</summary>
-    Private Sub AnswerFile(ByVal action As Action, ByVal szName As String)
-        AnswerMonoForm(action, "DialogForm",
-                       Sub(oForm)
-                           Dim nFlags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-                           Dim oDialog As Object = oForm.GetType().GetField("owner", nFlags).GetValue(oForm)
-                           Dim tDialog As Type = GetType(FileDialog)
-                           DirectCast(tDialog.GetField("fileNameComboBox", nFlags).GetValue(oDialog), ComboBox).Text = Path.Combine(TestFolder, szName)
-                           DirectCast(tDialog.GetField("openSaveButton", nFlags).GetValue(oDialog), Button).PerformClick()
-                       End Sub)
-    End Sub
-
     ''' <summary>Imports a BASIC file through File > Import > BASIC File and returns the new window's text.</summary>
     Private Function ImportBasic(ByVal oMain As FrmMain, ByVal szName As String) As String
-        ' A window made before has reloaded the settings.
-        C64PrgGen.My.Settings.cfgCapsLockNagged = True
-        AnswerFile(Sub() Click(oMain.BASICFileToolStripMenuItem1), szName)
+        AnswerFileDialog(Sub() Click(oMain.BASICFileToolStripMenuItem1), Path.Combine(TestFolder, szName))
         Return DirectCast(oMain.ActiveMdiChild, frmProgram).txtProgram.Text
     End Function
 
@@ -90,11 +40,11 @@ Public Class ImportTests
 
     <Fact>
     Public Sub ImportPrgGeneratedByTheProgramGeneratesTheSameProgram()
-        Dim oMain As FrmMain = Main()
+        Dim oMain As FrmMain = MainWindow()
         Click(oMain.BASICProgramToolStripMenuItem)
         Dim oChild As frmProgram = DirectCast(oMain.ActiveMdiChild, frmProgram)
         oChild.txtProgram.Text = "10 PRINT ""HELLO"";A$" & vbCrLf & "20 GOTO 10"
-        AnswerFile(Sub() Click(oChild.ToFileToolStripMenuItem), "first.prg")
+        AnswerFileDialog(Sub() Click(oChild.ToFileToolStripMenuItem), Path.Combine(TestFolder, "first.prg"))
 
         ' Capitals in strings stay capitals, as they were typed.
         C64PrgGen.My.Settings.cfgUCImport = True
@@ -102,13 +52,13 @@ Public Class ImportTests
         Assert.EndsWith("10 PRINT ""HELLO"";A$" & vbCrLf & "20 GOTO 10" & vbCrLf, szText)
         oChild = DirectCast(oMain.ActiveMdiChild, frmProgram)
         Assert.Equal("Imported BASIC File - " & Path.Combine(TestFolder, "first.prg"), oChild.Text)
-        AnswerFile(Sub() Click(oChild.ToFileToolStripMenuItem), "again.prg")
+        AnswerFileDialog(Sub() Click(oChild.ToFileToolStripMenuItem), Path.Combine(TestFolder, "again.prg"))
         Assert.Equal(File.ReadAllBytes(Path.Combine(TestFolder, "first.prg")), File.ReadAllBytes(Path.Combine(TestFolder, "again.prg")))
     End Sub
 
     <Fact>
     Public Sub ImportT64ListsTheFirstUsedEntryUnderCommentLines()
-        Dim oMain As FrmMain = Main()
+        Dim oMain As FrmMain = MainWindow()
         ' Three directory slots, the first one free.
         File.WriteAllBytes(Path.Combine(TestFolder, "tape.t64"), MakeT64(3, 1, {m_byHello}))
         Dim szLines() As String = Split(ImportBasic(oMain, "tape.t64"), vbCrLf)
@@ -119,7 +69,7 @@ Public Class ImportTests
 
     <Fact>
     Public Sub ImportD64ListsTheChosenProgram()
-        Dim oMain As FrmMain = Main()
+        Dim oMain As FrmMain = MainWindow()
         Dim oImage As New cD64Image
         oImage.CreateNewImage("disk", "01")
         oImage.AddFile("first", {1, 8, 0, 0})
@@ -139,10 +89,10 @@ Public Class ImportTests
 
     <Fact>
     Public Sub ImportNonBasicPrgEndsAfterItsMessage()
-        Dim oMain As FrmMain = Main()
+        Dim oMain As FrmMain = MainWindow()
         File.WriteAllBytes(Path.Combine(TestFolder, "code.prg"), {0, &HC0, &HA9, 0, &H60})
         Dim bMessage As Boolean = False
-        AnswerMonoForm(Sub() AnswerFile(Sub() Click(oMain.BASICFileToolStripMenuItem1), "code.prg"), "MessageBoxForm",
+        AnswerForm(Sub() AnswerFileDialog(Sub() Click(oMain.BASICFileToolStripMenuItem1), Path.Combine(TestFolder, "code.prg")), "MessageBoxForm",
                        Sub(oBox)
                            bMessage = True
                            oBox.Controls.OfType(Of Button)().First().PerformClick()
@@ -153,9 +103,9 @@ Public Class ImportTests
 
     <Fact>
     Public Sub ImportBinaryFileGivesNumberedDataLines()
-        Dim oMain As FrmMain = Main()
+        Dim oMain As FrmMain = MainWindow()
         File.WriteAllBytes(Path.Combine(TestFolder, "data.bin"), {9, 1, 2, 3, 255})
-        AnswerDialog(Of dlgImportBin)(Sub() AnswerFile(Sub() Click(oMain.BinaryFileToolStripMenuItem), "data.bin"),
+        AnswerDialog(Of dlgImportBin)(Sub() AnswerFileDialog(Sub() Click(oMain.BinaryFileToolStripMenuItem), Path.Combine(TestFolder, "data.bin")),
                                       Sub(d)
                                           d.txtStartLine.Text = "100"
                                           d.txtIncrement.Text = "5"
@@ -168,7 +118,7 @@ Public Class ImportTests
 
     <Fact>
     Public Sub CreateD64ImageHoldsThePickedPrograms()
-        Dim oMain As FrmMain = Main()
+        Dim oMain As FrmMain = MainWindow()
         Dim byLong(599) As Byte
         byLong(0) = 1
         byLong(1) = 8
@@ -193,12 +143,12 @@ Public Class ImportTests
 
     <Fact>
     Public Sub GenerateToD64FileWritesAnImageHoldingTheProgram()
-        Dim oMain As FrmMain = Main()
+        Dim oMain As FrmMain = MainWindow()
         Click(oMain.BASICProgramToolStripMenuItem)
         Dim oChild As frmProgram = DirectCast(oMain.ActiveMdiChild, frmProgram)
         oChild.txtProgram.Text = "10 PRINT ""HI"""
-        AnswerFile(Sub() Click(oChild.ToFileToolStripMenuItem), "plain.prg")
-        AnswerDialog(Of dlgGetPrgName)(Sub() AnswerFile(Sub() Click(oChild.ToFileToolStripMenuItem), "prog.d64"),
+        AnswerFileDialog(Sub() Click(oChild.ToFileToolStripMenuItem), Path.Combine(TestFolder, "plain.prg"))
+        AnswerDialog(Of dlgGetPrgName)(Sub() AnswerFileDialog(Sub() Click(oChild.ToFileToolStripMenuItem), Path.Combine(TestFolder, "prog.d64")),
                                        Sub(d)
                                            d.szName = "hi there"
                                            d.DialogResult = DialogResult.OK
