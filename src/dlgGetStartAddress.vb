@@ -4,14 +4,7 @@ Public Class dlgGetStartAddress
     Public m_nLoadAddress As Integer
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' Decimal or $hex, read as the assembler reads a *= line (-4: not a number).
-        Dim nAddress As Integer = New cAssembler().GetStartAddress("*=" & Trim(txtStartAddr.Text))
-
-        If nAddress < 0 Or nAddress > 65535 Then
-            MessageBox.Show("Enter a valid start address (0-65535)", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Exit Sub
-        End If
-        m_nLoadAddress = nAddress
+        If Not GetNumber(txtStartAddr.Text, 0, 65535, "Enter a valid start address (0-65535)", m_nLoadAddress) Then Exit Sub
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

@@ -18,24 +18,8 @@ Public Class dlgNewLibrary
             Return
         End If
         ' A BASIC program holds the library from 2049 on (CC64Prg.LoadLibrary).
-        Try
-            nStartAddress = cLibrary.GetValue(txtStartAddress.Text)
-        Catch ex As Exception
-            nStartAddress = -1
-        End Try
-        If nStartAddress < 2049 Or nStartAddress > 65535 Then
-            MessageBox.Show("Enter a valid start address (2049-65535)", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Return
-        End If
-        Try
-            nVarBlockAddress = cLibrary.GetValue(txtVarBlockAddress.Text)
-        Catch ex As Exception
-            nVarBlockAddress = -1
-        End Try
-        If nVarBlockAddress < 0 Or nVarBlockAddress > 65535 Then
-            MessageBox.Show("Enter a valid var block address (0-65535)", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Return
-        End If
+        If Not GetNumber(txtStartAddress.Text, 2049, 65535, "Enter a valid start address (2049-65535)", nStartAddress) Then Return
+        If Not GetNumber(txtVarBlockAddress.Text, 0, 65535, "Enter a valid var block address (0-65535)", nVarBlockAddress) Then Return
 
         m_szName = szName
         m_nStartAddress = nStartAddress
