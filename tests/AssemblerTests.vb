@@ -175,18 +175,18 @@ Public Class AssemblerTests
         Next
     End Sub
 
-    ''' <summary>Raises a protected event method of a control as Windows would.</summary>
-    Private Sub Raise(ByVal oControl As Control, ByVal szMethod As String, ByVal oArgs As EventArgs)
-        GetType(Control).GetMethod(szMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oControl, {oArgs})
-    End Sub
-
-    ''' <summary>Enter's auto-indent (ReformatLine) lays directive lines out with ContainsDirective. Mono's
-    ''' GetLineFromCharIndex puts the caret at a line's end on the next line, so the key itself is not driven.</summary>
     <Fact>
-    Public Sub DirectiveLinesAreLaidOutInColumns()
-        Assert.Equal("msg" & vbTab & "TEXT" & vbTab & "'a b'", AssemblerFunctions.ContainsDirective("msg TEXT 'a b'"))
-        Assert.Equal(vbTab & "byte" & vbTab & "1, 2", AssemblerFunctions.ContainsDirective("byte 1, 2"))
-        Assert.Equal("##NODIRECTIVES##", AssemblerFunctions.ContainsDirective("loop lda #1"))
+    Public Sub EnterLaysTheLineOutInColumns()
+        Dim oWin As frmProgram = NewAsm("loop lda #1")
+        C64PrgGen.My.Settings.cfgAutoIndent = True
+        oWin.txtProgram.Select(oWin.txtProgram.TextLength, 0)
+        Raise(oWin.txtProgram, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal("loop" & vbTab & "lda" & vbTab & "#1" & vbCrLf & vbTab, oWin.txtProgram.Text)
+        ' A directive line is laid out by ContainsDirective.
+        oWin.txtProgram.Text = "msg text 'a b'"
+        oWin.txtProgram.Select(oWin.txtProgram.TextLength, 0)
+        Raise(oWin.txtProgram, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal("msg" & vbTab & "text" & vbTab & "'a b'" & vbCrLf & vbTab, oWin.txtProgram.Text)
     End Sub
 
     <Fact>

@@ -141,7 +141,8 @@ Public Module TestHelpers
         Raise(oControl, "OnClick", EventArgs.Empty)
     End Sub
 
-    Private Sub Raise(ByVal oControl As Control, ByVal szMethod As String, ByVal e As EventArgs)
+    ''' <summary>Raises a protected event method of a control (OnKeyPress, OnMouseMove...) as Windows would.</summary>
+    Public Sub Raise(ByVal oControl As Control, ByVal szMethod As String, ByVal e As EventArgs)
         GetType(Control).GetMethod(szMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oControl, {e})
         Application.DoEvents()
     End Sub
