@@ -167,10 +167,9 @@ Public Class EditorTests
         Dim oText As TextBox = Editor(oMain).txtProgram
         oText.Text = "10 PRINT" & vbCrLf & "20 END"
         ClickText(oText, 3)
-        Dim nFirstLine As Integer = CInt(oMain.ToolStripStatusLabelLine.Text.Substring(6))
+        Assert.Equal("Line: 1", oMain.ToolStripStatusLabelLine.Text)
         ClickText(oText, 13)
-        ' Mono counts TextBox lines from 1 (Windows from 0), so only the step is checked here.
-        Assert.Equal("Line: " & (nFirstLine + 1), oMain.ToolStripStatusLabelLine.Text)
+        Assert.Equal("Line: 2", oMain.ToolStripStatusLabelLine.Text)
         Assert.Equal("Col: 4", oMain.ToolStripStatusColumn.Text)
     End Sub
 
