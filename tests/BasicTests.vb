@@ -2,21 +2,12 @@ Imports C64PrgGen.My
 
 ''' <summary>The BASIC and pBASIC jobs of the program editor, driven through its menu items.</summary>
 Public Class BasicTests
-    Implements IDisposable
 
     Private Const PROGRAM As String = "10 PRINT ""HI""" & vbCrLf & "20 GOTO 10" & vbCrLf
 
     ''' <summary>What a C64 holds for PROGRAM from $0801: links, line numbers, tokens, zero ends.</summary>
     Private ReadOnly m_byProgram() As Byte = {&HC, 8, 10, 0, &H99, &H20, &H22, &H48, &H49, &H22, 0,
                                              &H15, 8, 20, 0, &H89, &H20, &H31, &H30, 0, 0, 0}
-
-    ''' <summary>
-    ''' Disposes the main window while the display is there: Mono fails on the progress bar these
-    ''' jobs paint when it is only finalized after the display has gone.
-    ''' </summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        MyProject.Forms.FrmMain.Dispose()
-    End Sub
 
     ''' <summary>A new editor window of the main window (BASIC unless another New item is given) holding szText.</summary>
     Private Function EditorWindow(ByVal szText As String, Optional ByVal oNewItem As ToolStripMenuItem = Nothing) As frmProgram

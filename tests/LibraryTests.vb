@@ -3,17 +3,6 @@
 ''' from a BASIC program (USELIB and procedure calls).
 ''' </summary>
 Public Class LibraryTests
-    Implements IDisposable
-
-    ''' <summary>
-    ''' Mono: a window's back buffer (e.g. the main window's progress bar) freed only at exit crashes
-    ''' the run, so each test ends with every window disposed; the next test gets a new main window.
-    ''' </summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each oForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            oForm.Dispose()
-        Next
-    End Sub
 
     Private Shared ReadOnly m_byCode As Byte() = {&HA9, 0, &H60, &HAD, 0, &H71, &H60}
 
