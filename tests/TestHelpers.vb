@@ -61,26 +61,7 @@ Public Module TestHelpers
     ''' presses its buttons. Returns the dialog that was answered.
     ''' </summary>
     Public Function AnswerDialog(Of T As Form)(ByVal action As Action, ByVal answer As Action(Of T)) As T
-        Dim oFound As T = Nothing
-        Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler oTimer.Tick, Sub()
-                                    For Each oForm As Form In Application.OpenForms
-                                        If TypeOf oForm Is T AndAlso oForm.Visible AndAlso oFound Is Nothing Then
-                                            oFound = DirectCast(oForm, T)
-                                            oTimer.Stop()
-                                            answer(oFound)
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        oTimer.Start()
-        Try
-            action()
-        Finally
-            oTimer.Stop()
-            oTimer.Dispose()
-        End Try
-        Return oFound
+        Return DirectCast(AnswerForm(action, GetType(T).Name, Sub(oForm) answer(DirectCast(oForm, T))), T)
     End Function
 
     ''' <summary>Runs action; when a visible form whose type is named szKind opens, calls answer with it.</summary>
