@@ -1,6 +1,7 @@
 ' Stand-in for the behaviour of Windows' edit control that the editor window relies on, where
 ' Mono's TextBox differs: GetLineFromCharIndex counts lines from 0 (Mono counts from 1), and
-' GetCharFromPosition of an empty text gives no character (Mono throws).
+' GetCharFromPosition gives no character at a point past the end of the text, an empty text
+' included (Mono throws).
 Public Class ProgramTextBox
     Inherits System.Windows.Forms.TextBox
 
@@ -9,10 +10,11 @@ Public Class ProgramTextBox
         Return Text.Substring(0, Math.Min(Math.Max(nIndex, 0), TextLength)).Split(ControlChars.Lf).Length - 1
     End Function
 
-    ''' <summary>The character nearest to the point, or Chr(0) where there is no text.</summary>
+    ''' <summary>The character nearest to the point, or Chr(0) where the nearest place is past the end of the text.</summary>
     Public Overrides Function GetCharFromPosition(ByVal pt As Point) As Char
-        If TextLength = 0 Then Return ChrW(0)
-        Return MyBase.GetCharFromPosition(pt)
+        Dim nIndex As Integer = GetCharIndexFromPosition(pt)
+        If nIndex < 0 OrElse nIndex >= TextLength Then Return ChrW(0)
+        Return Text(nIndex)
     End Function
 
 End Class

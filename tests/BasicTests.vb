@@ -129,21 +129,30 @@ Public Class BasicTests
     End Sub
 
     <Fact>
-    Public Sub HoveringAConstantShowsItsValue()
-        Dim oChild As frmProgram = EditorWindow("10 POKE BORDER,0")
+    Public Sub HoveringAConstantShowsItsValueAndBelowTheLastLineNothing()
+        Dim oChild As frmProgram = EditorWindow("10 POKE BORDER,0" & vbCrLf & "20 END" & vbCrLf)
         MySettings.Default.cfgCstNames.Add("BORDER")
         MySettings.Default.cfgCstValues.Add("53280")
         Try
-            Cursor.Position = oChild.txtProgram.PointToScreen(oChild.txtProgram.GetPositionFromCharIndex(11))
-            For i As Integer = 1 To 10
-                Application.DoEvents()
-                Threading.Thread.Sleep(20)
-            Next
+            ' Below the last line, an empty one, the text box has no character under the pointer.
+            HoverAt(oChild.txtProgram, New Drawing.Point(20, oChild.txtProgram.Height - 10))
+            Assert.Equal("", oChild.ToolTip1.GetToolTip(oChild.txtProgram))
+            HoverAt(oChild.txtProgram, oChild.txtProgram.GetPositionFromCharIndex(11))
             Assert.Equal("BORDER = 53280", oChild.ToolTip1.GetToolTip(oChild.txtProgram))
         Finally
             MySettings.Default.cfgCstNames.Remove("BORDER")
             MySettings.Default.cfgCstValues.Remove("53280")
         End Try
+    End Sub
+
+    ''' <summary>Puts the pointer at a point of the text box and lets it handle the move.</summary>
+    Private Sub HoverAt(ByVal oText As TextBox, ByVal ptAt As Drawing.Point)
+        Cursor.Position = oText.PointToScreen(ptAt)
+        Raise(oText, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, ptAt.X, ptAt.Y, 0))
+        For i As Integer = 1 To 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Next
     End Sub
 
     <Fact>
