@@ -178,8 +178,7 @@ Public Class dlgCodeSnippet
             txtSnipBuffer.Text = sCode
             ' The text box copy acts on its selection, so the hidden buffer is filled and fully
             ' selected before copying.
-            txtSnipBuffer.SelectionStart = 0
-            txtSnipBuffer.SelectionLength = Len(txtSnipBuffer.Text)
+            txtSnipBuffer.SelectAll()
             Clipboard.Clear()
             txtSnipBuffer.Copy()
 
@@ -200,8 +199,7 @@ Public Class dlgCodeSnippet
         If m_nSnippetNo <> -1 Then
             ' copy the previewed code unchanged to the clipboard
             txtSnipBuffer.Text = txtPreview.Text
-            txtSnipBuffer.SelectionStart = 0
-            txtSnipBuffer.SelectionLength = Len(txtSnipBuffer.Text)
+            txtSnipBuffer.SelectAll()
             Clipboard.Clear()
             txtSnipBuffer.Copy()
         End If

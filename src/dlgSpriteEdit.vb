@@ -1481,7 +1481,7 @@ Public Class dlgSpriteEdit
             End With
             ' Selecting all the text in the hidden box and calling Copy puts the whole generated
             ' listing on the system clipboard.
-            txtBuffer.SelectionStart = 0 : txtBuffer.SelectionLength = Len(txtBuffer.Text)
+            txtBuffer.SelectAll()
             Clipboard.Clear() : txtBuffer.Copy()
         End If
     End Sub

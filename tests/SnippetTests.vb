@@ -32,16 +32,25 @@ Public Class SnippetTests
                                             AnswerDialog(Of dlgNewSnippet)(Sub() oDialog.btnNew.PerformClick(),
                                                                            Sub(oNew)
                                                                                oNew.cboType.SelectedIndex = Constants.SnippetTypes.snpMisc
-                                                                               oNew.txtDescription.Text = "Count to 3"
-                                                                               oNew.txtCode.Text = "!1 PRINT X" & vbCrLf & "X=X+1" & vbCrLf & "IF X<3 THEN !1"
+                                                                               oNew.txtDescription.Text = "My Border Flash"
+                                                                               oNew.txtCode.Text = "!1 POKE 53280,X" & vbCrLf & "X=X+1" & vbCrLf & "IF X<16 GOTO !1" & vbCrLf & "PRINT ""DONE"" : REM A&B"
                                                                                oNew.OK_Button.PerformClick()
                                                                            End Sub)
-                                            Preview(oDialog, "Count to 3")
-                                            oDialog.txtStartLine.Text = "200"
+                                            Preview(oDialog, "My Border Flash")
+                                            oDialog.txtStartLine.Text = "1000"
                                             oDialog.OK_Button.PerformClick()
                                         End Sub)
-        Assert.Equal("200 PRINT X" & vbCrLf & "210 X=X+1" & vbCrLf & "220 IF X<3 THEN 200" & vbCrLf, oWindow.txtProgram.Text)
-        Assert.Contains("<description>Count to 3</description>", File.ReadAllText(Path.Combine(TestFolder, "snippets.xml")))
+        Dim szFirst As String = "1000 POKE 53280,X" & vbCrLf & "1010 X=X+1" & vbCrLf & "1020 IF X<16 GOTO 1000" & vbCrLf & "1030 PRINT ""DONE"" : REM A&B" & vbCrLf
+        Assert.Equal(szFirst, oWindow.txtProgram.Text)
+        Assert.Contains("<description>My Border Flash</description>", File.ReadAllText(Path.Combine(TestFolder, "snippets.xml")))
+        ' Inserted again from line 10, a text shorter than the one the dialog copied before.
+        AnswerDialog(Of dlgCodeSnippet)(Sub() Click(oWindow.ToolStripMenuItemCodeSnippet),
+                                        Sub(oDialog)
+                                            Preview(oDialog, "My Border Flash")
+                                            oDialog.txtStartLine.Text = "10"
+                                            oDialog.OK_Button.PerformClick()
+                                        End Sub)
+        Assert.Equal(szFirst & "10 POKE 53280,X" & vbCrLf & "20 X=X+1" & vbCrLf & "30 IF X<16 GOTO 10" & vbCrLf & "40 PRINT ""DONE"" : REM A&B" & vbCrLf, oWindow.txtProgram.Text)
     End Sub
 
     <Fact>

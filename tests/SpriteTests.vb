@@ -74,13 +74,16 @@ Public Class SpriteTests
                                            oEdit.btnNew.PerformClick()
                                            MouseAt(oEdit.pbSprite, MouseButtons.Left, 5, 5)
                                            MouseAt(oEdit.pbSprite, MouseButtons.Left, 5, 20 * 16 + 5)
-                                           AnswerDialog(Of dlgSpriteDataGen)(Sub() Click(oEdit.ToListingToolStripMenuItem),
-                                                                             Sub(oGen)
-                                                                                 oGen.TxtStart.Text = "1000"
-                                                                                 oGen.chkGenData.Checked = True
-                                                                                 oGen.txtDATA.Text = "8"
-                                                                                 oGen.OK_Button.PerformClick()
-                                                                             End Sub)
+                                           ' The listing made last is the one pasted, here one shorter than the first.
+                                           For Each szStart As String In {"10000", "1000"}
+                                               AnswerDialog(Of dlgSpriteDataGen)(Sub() Click(oEdit.ToListingToolStripMenuItem),
+                                                                                 Sub(oGen)
+                                                                                     oGen.TxtStart.Text = szStart
+                                                                                     oGen.chkGenData.Checked = True
+                                                                                     oGen.txtDATA.Text = "8"
+                                                                                     oGen.OK_Button.PerformClick()
+                                                                                 End Sub)
+                                           Next
                                            oEdit.OK_Button.PerformClick()
                                        End Sub)
         oMain.m_oSprites.DeleteAllSprites()
