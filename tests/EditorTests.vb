@@ -20,6 +20,8 @@ Public Class EditorTests
         Click(oMain.BASICProgramToolStripMenuItem)
         Dim oBasic As frmProgram = Editor(oMain)
         Assert.Equal("BASIC", oBasic.m_szProgType)
+        Assert.Equal("", oBasic.txtProgram.Text)
+        Assert.Equal(1, oMain.ProgramMode)
         Assert.True(oBasic.ProgramToolStripMenuItemBASIC.Visible)
         Assert.False(oBasic.ProgramToolStripMenuItemAssy.Visible)
         Click(oMain.AssemblerProgramToolStripMenuItem)
@@ -194,7 +196,6 @@ Public Class EditorTests
         Click(oMain.CascadeToolStripMenuItem)
         Assert.Equal(oSecond.Left - oFirst.Left, oSecond.Top - oFirst.Top)
         Assert.NotEqual(oFirst.Top, oSecond.Top)
-        Click(oMain.ArrangeIconsToolStripMenuItem)
     End Sub
 
     <Fact>

@@ -1,16 +1,6 @@
 Public Class MainWindowTests
 
     <Fact>
-    Public Sub NewBasicProgramOpensAnEditorWindow()
-        Dim oMain As FrmMain = MainWindow()
-        Click(oMain.BASICProgramToolStripMenuItem)
-        Dim oChild As frmProgram = DirectCast(oMain.ActiveMdiChild, frmProgram)
-        Assert.NotNull(oChild)
-        Assert.Equal("", oChild.txtProgram.Text)
-        Assert.Equal(1, oMain.ProgramMode)
-    End Sub
-
-    <Fact>
     Public Sub TracedMessageReachesOutputPanelAndLog()
         Dim oMain As FrmMain = MainWindow()
         oMain.oTrace.Trace("hello output")

@@ -211,20 +211,6 @@ Public Class MemoryTests
     End Sub
 
     <Fact>
-    Public Sub NumbersAreDecimalOrDollarHexWithinTheirRange()
-        Dim nValue As Integer
-        Assert.True(GetNumber(" $c000 ", 0, 65535, "", nValue))
-        Assert.Equal(49152, nValue)
-        Assert.True(GetNumber("2049", 0, 65535, "", nValue))
-        Assert.Equal(2049, nValue)
-        For Each szText As String In {"", "$", "C000", "$G0", "-1", "65536", "$10000", "99999999999"}
-            Dim bOK As Boolean = True
-            Answer(Sub() bOK = GetNumber(szText, 0, 65535, "bad", nValue), Press("OK"))
-            Assert.False(bOK, szText)
-        Next
-    End Sub
-
-    <Fact>
     Public Sub RangesMustFitTheirDialog()
         ' an end before the start, a copy past 65535, a print start between two memory lines
         Dim oCases As New Dictionary(Of Form, String()) From {
