@@ -210,9 +210,9 @@ Partial Public Class FrmMain
 
     Private Sub ExitToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         If MessageBox.Show("Are you sure you want to quit?", My.Settings.cfgAppName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            ' Set before Application.Exit so the flag is already true while the forms close.
+            ' Set before closing so the flag is already true while the forms close.
             m_bExiting = True
-            Application.Exit()
+            Me.Close()
         End If
     End Sub
 

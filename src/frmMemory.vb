@@ -85,8 +85,9 @@ Public Class frmMemory
     ''' </summary>
     Private Sub frmMemory_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 
-        ' Update the window counter.
+        ' Update the window counter, and the main window's menus as a program window does.
         FrmMain.m_nChildWins -= 1
+        FrmMain.UpdateMainToolsMenu()
 
         ' Update the flag which indicates if we are dispaying the 
         ' memory window or not.

@@ -53,6 +53,8 @@ Partial Public Class frmProgram
 
                 Case DialogResult.Yes
 
+                    ' SaveProgramAs saves the active window, so this one is made active first.
+                    Me.Activate()
                     FrmMain.SaveProgramAs(m_szProgType)
 
                 Case DialogResult.No

@@ -212,6 +212,26 @@ Public Class EditorTests
         Assert.True(oEditor.IsDisposed)
     End Sub
 
+    <Fact>
+    Public Sub ExitSavesEachEditedWindowAndEndsTheProgram()
+        Dim oMain As FrmMain = MainWindow()
+        Click(oMain.BASICProgramToolStripMenuItem)
+        Editor(oMain).txtProgram.Text = "10 PRINT ""FIRST"""
+        Click(oMain.BASICProgramToolStripMenuItem)
+        Editor(oMain).txtProgram.Text = "10 PRINT ""SECOND"""
+        Dim szFiles() As String = {Path.Combine(TestFolder, "asked1.bas"), Path.Combine(TestFolder, "asked2.bas")}
+        Dim oTimeOut As New System.Windows.Forms.Timer With {.Interval = 10000}
+        AddHandler oTimeOut.Tick, Sub() Throw New TimeoutException("File > Exit did not end the program")
+        ' The program's message loop, as My.MyApplication runs it: it returns when the program ends.
+        Answer(Sub()
+                   oMain.BeginInvoke(Sub() oMain.ExitToolStripMenuItem.PerformClick())
+                   oTimeOut.Start()
+                   Application.Run(oMain)
+               End Sub, Press("Yes"), Press("Yes"), FileName(szFiles(0)), Press("Yes"), FileName(szFiles(1)))
+        oTimeOut.Dispose()
+        Assert.Equal({"10 PRINT ""FIRST""", "10 PRINT ""SECOND"""}, szFiles.Select(Function(s) File.ReadAllText(s)).OrderBy(Function(s) s))
+    End Sub
+
     ''' <summary>The recent files' items of the File menu, newest first.</summary>
     Private Function RecentItems(ByVal oMain As FrmMain) As ToolStripItem()
         Return oMain.FileToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Where(Function(o) TypeOf o.Tag Is String).ToArray()

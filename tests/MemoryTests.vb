@@ -1,47 +1,6 @@
 ''' <summary>Memory menu, disassembler and printing, run from the main window.</summary>
 Public Class MemoryTests
 
-    ''' <summary>
-    ''' Runs action and answers the windows it opens in turn, one answer each (AnswerDialog(Of Form)
-    ''' would take the main window itself for a message box or a file dialog).
-    ''' </summary>
-    Private Shared Sub Answer(ByVal action As Action, ByVal ParamArray answers() As Action(Of Form))
-        Dim oDone As New List(Of Form)
-        Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler oTimer.Tick, Sub()
-                                    For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                        If oForm.Visible AndAlso Not oForm.IsMdiChild AndAlso Not TypeOf oForm Is FrmMain AndAlso
-                                           Not oDone.Contains(oForm) AndAlso oDone.Count < answers.Length Then
-                                            oDone.Add(oForm)
-                                            ' answered from the queue, so that the timer goes on to answer what the answer opens
-                                            Dim oAnswer As Action(Of Form) = answers(oDone.Count - 1)
-                                            oForm.BeginInvoke(Sub() oAnswer(oForm))
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        oTimer.Start()
-        Try
-            action()
-        Finally
-            oTimer.Dispose()
-        End Try
-        Assert.Equal(answers.Length, oDone.Count)
-    End Sub
-
-    ''' <summary>Presses the button with this text (a message box's, a file dialog's).</summary>
-    Private Shared Function Press(ByVal szButton As String) As Action(Of Form)
-        Return Sub(oForm) oForm.Controls.OfType(Of Button).First(Function(o) o.Text.Replace("&", "") = szButton).PerformClick()
-    End Function
-
-    ''' <summary>Types a file name into a file dialog and presses Open or Save.</summary>
-    Private Shared Function FileName(ByVal szFile As String) As Action(Of Form)
-        Return Sub(oForm)
-                   oForm.Controls.OfType(Of ComboBox).First(Function(o) o.DropDownStyle = ComboBoxStyle.DropDown).Text = szFile
-                   oForm.Controls.OfType(Of Button).First(Function(o) o.Text.Replace("&", "") = "Open" Or o.Text.Replace("&", "") = "Save").PerformClick()
-               End Sub
-    End Function
-
     ''' <summary>Fills a dialog's text boxes by name and presses OK.</summary>
     Private Shared Function Fill(ByVal ParamArray szNameValues() As String) As Action(Of Form)
         Return Sub(oDlg)
@@ -193,13 +152,16 @@ Public Class MemoryTests
     End Sub
 
     <Fact>
-    Public Sub MemoryWindowPrintsTheChosenRange()
+    Public Sub MemoryWindowPrintsTheChosenRangeAndOnceClosedPrintingIsOff()
         Dim oMain As FrmMain = CleanMain()
         Click(oMain.DisplayToolStripMenuItem)
         Dim oPrinter As PagePrinter = PrintAndPreview(oMain, Fill("txtStartAddr", "c008", "txtEndAddr", "C018"))
         Assert.Equal(2, oPrinter.m_szText.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Length)
         Assert.StartsWith("C008  00", oPrinter.m_szText)
         Assert.Contains(vbCrLf & "C010  00", oPrinter.m_szText)
+        oMain.ActiveMdiChild.Close()
+        Assert.False(oMain.PrintToolStripMenuItem.Enabled)
+        Assert.False(oMain.PrintPreviewToolStripMenuItem.Enabled)
     End Sub
 
     <Fact>

@@ -88,6 +88,47 @@ Public Module TestHelpers
         Return oFound
     End Function
 
+    ''' <summary>
+    ''' Runs action and answers the windows it opens in turn, one answer each (AnswerDialog(Of Form)
+    ''' would take the main window itself for a message box or a file dialog).
+    ''' </summary>
+    Public Sub Answer(ByVal action As Action, ByVal ParamArray answers() As Action(Of Form))
+        Dim oDone As New List(Of Form)
+        Dim oTimer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler oTimer.Tick, Sub()
+                                    For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                        If oForm.Visible AndAlso Not oForm.IsMdiChild AndAlso Not TypeOf oForm Is FrmMain AndAlso
+                                           Not oDone.Contains(oForm) AndAlso oDone.Count < answers.Length Then
+                                            oDone.Add(oForm)
+                                            ' answered from the queue, so that the timer goes on to answer what the answer opens
+                                            Dim oAnswer As Action(Of Form) = answers(oDone.Count - 1)
+                                            oForm.BeginInvoke(Sub() oAnswer(oForm))
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+        oTimer.Start()
+        Try
+            action()
+        Finally
+            oTimer.Dispose()
+        End Try
+        Assert.Equal(answers.Length, oDone.Count)
+    End Sub
+
+    ''' <summary>Presses the button with this text (a message box's, a file dialog's).</summary>
+    Public Function Press(ByVal szButton As String) As Action(Of Form)
+        Return Sub(oForm) oForm.Controls.OfType(Of Button).First(Function(o) o.Text.Replace("&", "") = szButton).PerformClick()
+    End Function
+
+    ''' <summary>Types a file name into a file dialog and presses Open or Save.</summary>
+    Public Function FileName(ByVal szFile As String) As Action(Of Form)
+        Return Sub(oForm)
+                   oForm.Controls.OfType(Of ComboBox).First(Function(o) o.DropDownStyle = ComboBoxStyle.DropDown).Text = szFile
+                   oForm.Controls.OfType(Of Button).First(Function(o) o.Text.Replace("&", "") = "Open" Or o.Text.Replace("&", "") = "Save").PerformClick()
+               End Sub
+    End Function
+
     ''' <summary>Presses the button of oForm (at any depth) whose text without "&amp;" is szButton.</summary>
     Public Sub Press(ByVal oForm As Form, ByVal szButton As String)
         For Each oButton As Button In AllControls(oForm).OfType(Of Button)().ToList()
