@@ -1354,9 +1354,9 @@ past_data:
                 End If
 
 
-                ' nTokenStart grows by token length only, not by the skipped spaces. It therefore
-                ' trails the true position, and InStr finds the next match at or after it.
-                nTokenStart = nTokenStart + Len(colTokens(i).sToken)
+                ' nTokenStart moves past where this token stands in the line, so a short token
+                ' is not found again inside an earlier word.
+                nTokenStart = Math.Max(InStr(nTokenStart, szOrigLine, colTokens(i).sToken, CompareMethod.Text), nTokenStart) + Len(colTokens(i).sToken)
 
             Next
 

@@ -52,7 +52,7 @@ Partial Public Class frmProgram
 
             FrmMain.oTrace.Trace("Generation finished with error(s)")
             txtProgram.SelectionLength = 0
-            Exit Sub
+            GoTo GenerationDone
         End If
 
 
@@ -132,6 +132,7 @@ Partial Public Class frmProgram
             FrmMain.oTrace.Trace("Generation finished with error(s)")
         End If
 
+GenerationDone:
         txtProgram.SelectionLength = 0
 
         FrmMain.ToolStripProgressBar1.Maximum = 0
@@ -218,7 +219,7 @@ Partial Public Class frmProgram
 
             FrmMain.oTrace.Trace("Generation finished with error(s)")
             txtProgram.SelectionLength = 0
-            Exit Sub
+            GoTo GenerationDone
         End If
         If szFileName = "" Then
             nEndLine = szProgramCode.GetUpperBound(0)
@@ -300,6 +301,7 @@ Partial Public Class frmProgram
         End If
 
 
+GenerationDone:
         txtProgram.SelectionLength = 0
 
 
@@ -384,7 +386,7 @@ Partial Public Class frmProgram
 
             FrmMain.oTrace.Trace("Generation finished with error(s)")
             txtProgram.SelectionLength = 0
-            Exit Sub
+            GoTo GenerationDone
         End If
         If szFileName = "" Then
             nEndLine = szProgramCode.GetUpperBound(0)
@@ -465,6 +467,7 @@ Partial Public Class frmProgram
             FrmMain.oTrace.Trace("Generation finished with error(s)")
         End If
 
+GenerationDone:
         txtProgram.SelectionLength = 0
 
         FrmMain.ToolStripProgressBar1.Maximum = 0

@@ -173,10 +173,26 @@ Public Class BasicTests
     End Sub
 
     <Fact>
-    Public Sub LinesOutOfOrderAreReportedFromTheFirstLine()
+    Public Sub LinesOutOfOrderAreReportedFromTheFirstLineAndGenerationEnds()
         Dim oChild As frmProgram = EditorWindow("20 PRINT" & vbCrLf & "10 END")
+        Dim oMain As FrmMain = MyProject.Forms.FrmMain
+        For Each oItem As ToolStripMenuItem In {oChild.ToFileToolStripMenuItem, oChild.ToMemoryToolStripMenuItem, oChild.CalcMemoryUsageToolStripMenuItem}
+            oMain.txtTrace.Text = ""
+            Click(oItem)
+            Assert.Contains("Line numbers are not sequential or invalid. Line 10", oMain.txtTrace.Text)
+            ' The window is left as after any finished generation.
+            Assert.False(oMain.ToolStripStatusLabel1.Visible Or oMain.ToolStripProgressBar1.Visible, oItem.Text)
+            Assert.Equal(Cursors.Arrow, oChild.Cursor)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SpacesAfterTokensStayWhereTheLineHasThem()
+        Dim oChild As frmProgram = EditorWindow("10 IF F<1THEN C=0:REM READ IN A BYTE")
         Click(oChild.ToMemoryToolStripMenuItem)
-        Assert.Contains("Line numbers are not sequential or invalid. Line 10", MyProject.Forms.FrmMain.txtTrace.Text)
+        Dim byLine() As Byte = New Byte() {&H8B, &H20, &H46, &HB3, &H31, &HA7, &H20, &H43, &HB2, &H30, &H3A, &H8F, &H20}.
+            Concat(Text.Encoding.ASCII.GetBytes("READ IN A BYTE")).Concat({0}).ToArray()
+        Assert.Equal(byLine, Memory(5 + byLine.Length).Skip(5))
     End Sub
 
     <Fact>

@@ -46,8 +46,7 @@ Public Class ImportTests
         oChild.txtProgram.Text = "10 PRINT ""HELLO"";A$" & vbCrLf & "20 GOTO 10"
         AnswerFileDialog(Sub() Click(oChild.ToFileToolStripMenuItem), Path.Combine(TestFolder, "first.prg"))
 
-        ' Capitals in strings stay capitals, as they were typed.
-        C64PrgGen.My.Settings.cfgUCImport = True
+        ' With the default settings, capitals in strings stay capitals, as they were typed.
         Dim szText As String = ImportBasic(oMain, "first.prg")
         Assert.EndsWith("10 PRINT ""HELLO"";A$" & vbCrLf & "20 GOTO 10" & vbCrLf, szText)
         oChild = DirectCast(oMain.ActiveMdiChild, frmProgram)
@@ -62,7 +61,7 @@ Public Class ImportTests
         ' Three directory slots, the first one free.
         File.WriteAllBytes(Path.Combine(TestFolder, "tape.t64"), MakeT64(3, 1, {m_byHello}))
         Dim szLines() As String = Split(ImportBasic(oMain, "tape.t64"), vbCrLf)
-        Assert.Equal({"10 PRINT""hi""", ""}, szLines.Skip(6).ToArray())
+        Assert.Equal({"10 PRINT""HI""", ""}, szLines.Skip(6).ToArray())
         Assert.All(szLines.Take(6), Sub(szLine) Assert.StartsWith("!", szLine))
         Assert.Contains("!- Program   : PRG0 ($801-$80D, type $82)", szLines)
     End Sub
@@ -84,7 +83,7 @@ Public Class ImportTests
                                                End Sub)
         Assert.Equal({"FIRST", "HELLO"}, oDlg.lstFiles.Items.Cast(Of String)().ToArray())
         Assert.Contains("!- Import of : HELLO" & vbCrLf, szText)
-        Assert.EndsWith("-" & vbCrLf & "10 PRINT""hi""" & vbCrLf, szText)
+        Assert.EndsWith("-" & vbCrLf & "10 PRINT""HI""" & vbCrLf, szText)
     End Sub
 
     <Fact>

@@ -556,7 +556,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")> _
         Public Property cfgUCImport() As Boolean
             Get
                 Return CType(Me("cfgUCImport"), Boolean)
