@@ -51,7 +51,6 @@ Partial Public Class frmProgram
             FrmMain.oTrace.TraceError(szErrorMessage)
 
             FrmMain.oTrace.Trace("Generation finished with error(s)")
-            txtProgram.SelectionLength = 0
             GoTo GenerationDone
         End If
 
@@ -218,7 +217,6 @@ GenerationDone:
             FrmMain.oTrace.TraceError(szErrorMessage)
 
             FrmMain.oTrace.Trace("Generation finished with error(s)")
-            txtProgram.SelectionLength = 0
             GoTo GenerationDone
         End If
         If szFileName = "" Then
@@ -385,7 +383,6 @@ GenerationDone:
             FrmMain.oTrace.TraceError(szErrorMessage)
 
             FrmMain.oTrace.Trace("Generation finished with error(s)")
-            txtProgram.SelectionLength = 0
             GoTo GenerationDone
         End If
         If szFileName = "" Then
