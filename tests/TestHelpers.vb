@@ -118,14 +118,14 @@ Public Module TestHelpers
 
     ''' <summary>Presses the button with this text (a message box's, a file dialog's).</summary>
     Public Function Press(ByVal szButton As String) As Action(Of Form)
-        Return Sub(oForm) oForm.Controls.OfType(Of Button).First(Function(o) o.Text.Replace("&", "") = szButton).PerformClick()
+        Return Sub(oForm) Press(oForm, szButton)
     End Function
 
     ''' <summary>Types a file name into a file dialog and presses Open or Save.</summary>
     Public Function FileName(ByVal szFile As String) As Action(Of Form)
         Return Sub(oForm)
-                   oForm.Controls.OfType(Of ComboBox).First(Function(o) o.DropDownStyle = ComboBoxStyle.DropDown).Text = szFile
-                   oForm.Controls.OfType(Of Button).First(Function(o) o.Text.Replace("&", "") = "Open" Or o.Text.Replace("&", "") = "Save").PerformClick()
+                   AllControls(oForm).OfType(Of ComboBox)().First(Function(o) o.GetType() Is GetType(ComboBox) AndAlso o.DropDownStyle = ComboBoxStyle.DropDown).Text = szFile
+                   DirectCast(oForm.AcceptButton, Button).PerformClick()
                End Sub
     End Function
 
@@ -147,10 +147,7 @@ Public Module TestHelpers
 
     ''' <summary>Answers the Open or Save file dialog that action shows with the file szPath; False if none showed.</summary>
     Public Function AnswerFileDialog(ByVal action As Action, ByVal szPath As String) As Boolean
-        Return AnswerForm(action, "DialogForm", Sub(oForm)
-                                                                   AllControls(oForm).OfType(Of ComboBox)().First(Function(o) o.GetType() Is GetType(ComboBox) AndAlso o.DropDownStyle = ComboBoxStyle.DropDown).Text = szPath
-                                                                   DirectCast(oForm.AcceptButton, Button).PerformClick()
-                                                               End Sub) IsNot Nothing
+        Return AnswerForm(action, "DialogForm", FileName(szPath)) IsNot Nothing
     End Function
 
     ''' <summary>Presses a mouse button at (nX, nY) on a control, as a click there does.</summary>
