@@ -110,11 +110,11 @@ Public Class CMemory
             Catch ex As  _
                 EndOfStreamException
                 bReadSuccess = False
+            Finally
+                oBinReader.Close()
+
+                oBinFileStream.Close()
             End Try
-
-            oBinReader.Close()
-
-            oBinFileStream.Close()
             Trace.WriteLine(nStartAddress.ToString)
 
             ' Saving marks the image as no longer changed.
@@ -142,36 +142,39 @@ Public Class CMemory
                 Dim oBinReader As BinaryReader = New BinaryReader(oBinFileStream)
                 Dim bReadSuccess As Boolean
 
-                bReadSuccess = True
                 Try
-                    ' Two header bytes, low first: &H01, &H08 gives &H0801, which is 2049. A file
-                    ' shorter than two bytes loads nothing.
-                    If nStartAddress = 0 Then
-                        nStartAddress = oBinReader.ReadByte()
-                        nStartAddress = nStartAddress Or (oBinReader.ReadByte() * 256)
-                    End If
-                Catch ex As EndOfStreamException
-                    bReadSuccess = False
-                End Try
+                    bReadSuccess = True
+                    Try
+                        ' Two header bytes, low first: &H01, &H08 gives &H0801, which is 2049. A file
+                        ' shorter than two bytes loads nothing.
+                        If nStartAddress = 0 Then
+                            nStartAddress = oBinReader.ReadByte()
+                            nStartAddress = nStartAddress Or (oBinReader.ReadByte() * 256)
+                        End If
+                    Catch ex As EndOfStreamException
+                        bReadSuccess = False
+                    End Try
 
-                bReadSuccess = True
-                Try
-                    ' Reading stops only when ReadByte throws EndOfStreamException at the end of
-                    ' the file. Every remaining byte is stored from the start address upward.
-                    While bReadSuccess = True
-                        m_byRAM(nStartAddress) = oBinReader.ReadByte()
-                        nStartAddress = nStartAddress + 1
-                    End While
-                Catch ex As EndOfStreamException
-                    bReadSuccess = False
+                    bReadSuccess = True
+                    Try
+                        ' Reading stops when ReadByte throws EndOfStreamException at the end of
+                        ' the file, or when the end of memory is reached. Every remaining byte
+                        ' that fits is stored from the start address upward.
+                        While bReadSuccess = True AndAlso nStartAddress < m_byRAM.Length
+                            m_byRAM(nStartAddress) = oBinReader.ReadByte()
+                            nStartAddress = nStartAddress + 1
+                        End While
+                    Catch ex As EndOfStreamException
+                        bReadSuccess = False
+                    End Try
+                Finally
+                    oBinReader.Close()
+                    oBinFileStream.Close()
                 End Try
-
-                oBinReader.Close()
-                oBinFileStream.Close()
                 Trace.WriteLine(nStartAddress.ToString)
                 Me.Updated = True
             Else
-                MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, _
+                MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, _
                                MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
