@@ -114,7 +114,7 @@ Public Class CSprites
             ' IDs start at 1 so they match the sprites' positions in the collection.
             nSpriteID = 1
             ' clear the old sprites
-            m_oSpritesColl.Clear()
+            If nVersion = 1 Or nVersion = 2 Then m_oSpritesColl.Clear()
             ' and load the lines
             Select Case nVersion
                 Case 0
@@ -165,7 +165,9 @@ Public Class CSprites
                     Loop
             End Select
         Catch ex As Exception
-
+            Return (False)
+        Finally
+            If Not sr Is Nothing Then sr.Close()
         End Try
         Return True
     End Function
@@ -192,6 +194,7 @@ Public Class CSprites
         ' clear the old sprites
         m_oSpritesColl.Clear()
 
+        Try
         Do While x.Read()
             Select Case x.NodeType
                 ' A sprite is committed only at </sdata>, so description, include and multi must
@@ -221,6 +224,7 @@ Public Class CSprites
                     If x.Name = "sprite" Then
                         ' create a blank sprite here
                         poSprite = New CSprite(0, "", False, False)
+                        szSpriteDescription = ""
                     End If
                     ' tag ready for element text
 
@@ -248,7 +252,9 @@ Public Class CSprites
 
             End Select
         Loop
-        x.Close()
+        Finally
+            x.Close()
+        End Try
         Return True
     End Function
     Public Function SaveSprites() As Boolean
@@ -282,7 +288,7 @@ Public Class CSprites
                 sr.WriteLine("<sprites>")
                 For Each oSprite In m_oSpritesColl
                     sr.WriteLine("  <sprite>")
-                    szLine = String.Format("    <description>{0}</description>", oSprite.GetDescription)
+                    szLine = String.Format("    <description>{0}</description>", System.Security.SecurityElement.Escape(oSprite.GetDescription))
                     sr.WriteLine(szLine)
                     szLine = String.Format("    <include>{0}</include>", oSprite.IsIncluded)
                     sr.WriteLine(szLine)
@@ -433,7 +439,7 @@ Public Class CSprites
     ' copy the whole sprite image and to the instance buffer
     Public Sub Copy(ByVal nSpriteID As Integer)
         ' just copy all the variables across
-        m_oSpriteBuffer = m_oSpritesColl.Item(nSpriteID)
+        m_oSpriteBuffer = New CSprite(m_oSpritesColl.Item(nSpriteID))
     End Sub
 
     ' copy the buffer to the sprite
