@@ -455,6 +455,7 @@ Public Class CSprite
                 If m_nCurrentRow = 20 Then
                     bContinue = False
                     m_nCurrentRow = 0
+                    m_lData = 0
                 Else
                     m_nCurrentRow = m_nCurrentRow + 1
                     m_lData = 0
