@@ -29,9 +29,9 @@ Partial Public Class FrmMain
     Private Sub SearchToolStripMenuItem_Click_2(ByVal sender As Object, ByVal e As EventArgs) Handles SearchToolStripMenuItem.Click
         Dim hnv As System.Windows.Forms.HelpNavigator = HelpNavigator.TableOfContents
 
-        hnv = Windows.Forms.HelpNavigator.TableOfContents
+        hnv = Windows.Forms.HelpNavigator.Find
 
-        Help.ShowHelp(Me, "C64PrgGen.chm", hnv)
+        Help.ShowHelp(Me, "C64PrgGen.chm", hnv, "")
 
         Dim hlpP As HelpProvider = New HelpProvider
 
@@ -348,6 +348,7 @@ Partial Public Class FrmMain
                         Catch eEOF As EndOfStreamException
                             bOK = False
                         End Try
+                        binReader.Close()
 
                         ' The arrow cursor is restored only after the Try, so it comes back
                         ' whether the loop ended at end of file or not.
@@ -539,19 +540,20 @@ Partial Public Class FrmMain
             frmProg = ActiveMdiChild
         End If
 
-        ' ProgramMode is set by the most recent New handler, not by the active child. Opening a
-        ' BASIC program and then an assembler program leaves mode 2 even if the BASIC window is
-        ' active again.
-        Select Case Me.ProgramMode
+        ' The generator follows the program type of the active child. Other window types fall
+        ' back to ProgramMode, which is set by the most recent New handler.
+        Select Case frmProg.m_szProgType
 
-            Case 1
+            Case "BASIC"
                 frmProg.ToFileToolStripMenuItem_Click(sender, e)
 
-            Case 2
+            Case "ASSY"
                 frmProg.ToFileToolStripMenuItem1_Click(sender, e)
 
-            Case 4
-                frmProg.ToolStripMenuItem3_Click(sender, e)
+            Case Else
+                If Me.ProgramMode = 4 Then
+                    frmProg.ToolStripMenuItem3_Click(sender, e)
+                End If
         End Select
 
     End Sub
