@@ -524,7 +524,7 @@ Partial Public Class FrmMain
     End Sub
     Private Sub SaveToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles SaveToolStripMenuItem1.Click
         Dim SMB As New dlgSaveMemBlock
-        Dim frmMemChild As New frmMemory
+        Dim frmMemChild As frmMemory = m_frmMemoryChild
 
         If m_bTabbedMDI = True Then
         End If
@@ -651,6 +651,7 @@ Partial Public Class FrmMain
         Else
             childWin = Me.ActiveMdiChild
         End If
+        If childWin Is Nothing Then Exit Sub
         ' For the memory window, the toolbar Save opens the memory block save.
         If childWin.Name = "frmMemory" Then
             SaveToolStripMenuItem1_Click(sender, e)
@@ -679,7 +680,7 @@ Partial Public Class FrmMain
                     ' The library name is the second space-separated word of the first line, so a
                     ' first line of "X gfx" saves to cfgLibPath\gfx.lib. Splitting on single
                     ' spaces means a double space yields an empty word.
-                    szLibStatement = basChild.txtProgram.Lines(0)
+                    szLibStatement = If(basChild.txtProgram.Lines.Length > 0, basChild.txtProgram.Lines(0), "")
                     Words = szLibStatement.Split(" ")
                     ' With more than two words the message is shown and the file is still saved
                     ' using the second word. With one word only the message is shown and nothing
