@@ -7,6 +7,7 @@ Partial Public Class FrmMain
     'When true, sely.bin window displayed inside C64PrgGenMain window. When false, sely.bin window is separate.
 #Region " Printing stuff"
     ' Used while printing
+    Private m_szDocumentContents As String
 
     Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripMenuItem.Click
         Dim frmProg As frmProgram
@@ -44,6 +45,7 @@ Partial Public Class FrmMain
 
         ' A new dialog is built on each preview. It shares PrintDocument1, whose PrintPage handler
         ' reads stringToPrint and m_prtFont.
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog
         With PrintPreviewDialog1
             .ClientSize = New Size(400, 300)
@@ -53,6 +55,7 @@ Partial Public Class FrmMain
             .UseAntiAlias = True
         End With
 
+        m_szDocumentContents = stringToPrint
         PrintPreviewDialog1.Document = PrintDocument1
         PrintPreviewDialog1.ShowDialog()
 
@@ -94,6 +97,7 @@ Partial Public Class FrmMain
                 m_prtFont = My.Settings.cfgMemFontName
 
         End Select
+        m_szDocumentContents = stringToPrint
         PrintDocument1.Print()
 
     End Sub
@@ -125,6 +129,7 @@ Partial Public Class FrmMain
 
         ' Print additional pages if necessary.
         e.HasMorePages = (stringToPrint.Length > 0)
+        If Not e.HasMorePages Then stringToPrint = m_szDocumentContents
     End Sub
 
     ' Display the print dialog.
@@ -154,16 +159,17 @@ Partial Public Class FrmMain
         If dlgPrint.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             Dim sb As New System.Text.StringBuilder("")
-            Dim iCurCount As Integer = 1
+            Dim iCurCount As Integer = 0
             Dim startAddress As String = dlgPrint.m_szStartAddress
             Dim endAddress As String = dlgPrint.m_szEndAddress
             Dim done As Boolean
             Dim CurAddress As String
 
             ' Find the line we want to start at
-            While (Microsoft.VisualBasic.Left(MemLines(iCurCount), 4) <> startAddress)
+            While iCurCount < MemLines.Length AndAlso (Microsoft.VisualBasic.Left(MemLines(iCurCount), 4) <> startAddress)
                 iCurCount += 1
             End While
+            If iCurCount >= MemLines.Length Then Return "cancelled"
 
             ' Collect the lines up until the end address
             done = False
