@@ -945,8 +945,8 @@ Public Class CTestProgs
                 m_txtProgram.Text &= "690 A$(R%-I+1)=T$" & vbCrLf
                 m_txtProgram.Text &= "700 NEXT I" & vbCrLf
                 m_txtProgram.Text &= "750 GOSUB 950" & vbCrLf
-                m_txtProgram.Text &= "800 C=1: FOR I=2 TO S" & vbCrLf
-                m_txtProgram.Text &= "810 IF A$(I)>A$(I+1) GOTO 830" & vbCrLf
+                m_txtProgram.Text &= "800 C=1: FOR I=1 TO S-1" & vbCrLf
+                m_txtProgram.Text &= "810 IF A$(I)<A$(I+1) GOTO 830" & vbCrLf
                 m_txtProgram.Text &= "820 C=0" & vbCrLf
                 m_txtProgram.Text &= "830 NEXT I" & vbCrLf
                 m_txtProgram.Text &= "840 IF C=0 GOTO 600" & vbCrLf
