@@ -121,9 +121,9 @@ Public Class dlgCodeSnippet
                         ' last but one, so only "3" is read.
                         nLabelNo = CInt(Val(sLine(j) & sLine(j + 1)))           ' next 2 chars are 2-digit label number
                     Else
-                        nLabelNo = Val(sLine(j))                                 ' one more char is a 1-digit label number
+                        nLabelNo = CInt(Val(Mid(sLine, j + 1, 1)))               ' one more char is a 1-digit label number
                     End If
-                    If nLabelNo < 0 Or nLabelNo > 10 Then
+                    If nLabelNo < 1 Or nLabelNo > 9 Then
                         ' invalid label don't know what to do with it
                         MessageBox.Show("Labels must be numbered 1 to 9", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Hand)
                         Return False
@@ -168,7 +168,7 @@ Public Class dlgCodeSnippet
                         ' label digit and one separator. Example: "!1 PRINT X" at index 0 with
                         ' start 1000 becomes "1000 PRINT X", and "GOTO !1" at index 1 becomes
                         ' "1010 GOTO 1000".
-                        sCode = sCode & CStr(nStartNo + i * Increment) & " " & Microsoft.VisualBasic.Right(snipLines(i), Len(sLine) - 3) & vbCrLf
+                        sCode = sCode & CStr(nStartNo + i * Increment) & " " & Mid(sLine, 4) & vbCrLf
                     Else
                         sCode = sCode & CStr(nStartNo + i * Increment) & " " & snipLines(i) & vbCrLf
                     End If
@@ -349,11 +349,13 @@ Public Class dlgCodeSnippet
                     sNode = reader.Name
                     If reader.Name = "snippet" Then                             ' new snippet
                         snip = New CSnippet
+                    ElseIf reader.Name = "line" Then
+                        snip.sCodeLine(snip.nLines) = ""
+                        snip.nLines += 1
                     End If
                 ' Whitespace between elements arrives as Whitespace nodes, not Text, so
                 ' indentation is never taken as code. An empty line element gives no Text node at
-                ' all, so a blank code line does not come back and the lines after it each move up
-                ' one number.
+                ' all, so each code line is counted at its start tag and its text filled in later.
                 Case XmlNodeType.Text
                     Select Case sNode
                         Case "type"
@@ -362,8 +364,7 @@ Public Class dlgCodeSnippet
                         Case "description"
                             snip.sDescription = reader.Value
                         Case "line"
-                            snip.sCodeLine(snip.nLines) = reader.Value
-                            snip.nLines += 1
+                            snip.sCodeLine(snip.nLines - 1) = reader.Value
                     End Select
             End Select
         End While
@@ -867,7 +868,7 @@ Public Class dlgCodeSnippet
                     ' a snippet was selected
                     m_nSnippetNo = j
                     ' set the contents of the form fields from the selected snippet
-                    For i = 0 To m_oSnippetColl(j).nLines
+                    For i = 0 To m_oSnippetColl(j).nLines - 1
                         sText = sText + m_oSnippetColl(j).sCodeLine(i)
                         If i < m_oSnippetColl(j).nLines - 1 Then
                             sText += (vbCrLf)
@@ -877,6 +878,7 @@ Public Class dlgCodeSnippet
                     btnDelete.Enabled = True
                     Exit For
                 Else
+                    m_nSnippetNo = -1
                     txtPreview.Text = ""
                     btnDelete.Enabled = False
                 End If
