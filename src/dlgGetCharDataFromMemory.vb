@@ -122,10 +122,10 @@ Public Class dlgGetCharDataFromMemory
             End If
 
             ' - - - - - - - - - - - - - - - - - - - - - - - - - 
-            ' check if  start sprite + num.of sprites to extract
+            ' check if the last sprite to extract (start sprite + num.of sprites - 1)
             ' is more than max. Sprites (127), if this is so ..
             ' inform user
-            If nStartSprite + nNumSprites > 127 Then
+            If nStartSprite + nNumSprites - 1 > 127 Then
                 MessageBox.Show("Cannot extract more sprites than the max. number of sprites (127).", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 bValuesOK = False
                 GoTo ExitOKClick
