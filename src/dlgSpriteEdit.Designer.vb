@@ -93,7 +93,7 @@ Partial Class dlgSpriteEdit
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
-        Me.TableLayoutPanel1.Controls.Add(Me.Button4, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.Button4, 1, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.OK_Button, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.btnHelp, 2, 0)
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(427, 429)
