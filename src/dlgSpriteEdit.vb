@@ -416,6 +416,7 @@ Public Class dlgSpriteEdit
                     Next
                 Next
             End If
+            gPreview.Dispose()
             ' These assignments fire chkInclude_CheckedChanged and txtDescription_TextChanged,
             ' which store the values back. The description is stored again upper-cased.
             chkInclude.Checked = FrmMain.m_oSprites.GetIncluded(m_nCurrentSprite)
@@ -673,7 +674,7 @@ Public Class dlgSpriteEdit
                     nX = CInt(Int(e.X / 16)) : nY = CInt(Int(e.Y / 16))
                     ' Coordinates go negative when a drag leaves the box to the left or top; those
                     ' positions are ignored.
-                    If nX > 24 Or nY > 21 Or nX < 0 Or nY < 0 Then Return
+                    If nX > 23 Or nY > 20 Or nX < 0 Or nY < 0 Then Return
                     If nX <> m_XPos Or nY <> m_YPos Then
                         Select Case m_nCurrentColour
                             Case 1
@@ -686,7 +687,7 @@ Public Class dlgSpriteEdit
                     End If
                 Else
                     nX = CInt(Int(e.X / 32)) : nY = CInt(Int(e.Y / 16))
-                    If nX > 24 Or nY > 21 Or nX < 0 Or nY < 0 Then Return
+                    If nX > 11 Or nY > 20 Or nX < 0 Or nY < 0 Then Return
                     If nX <> m_XPos Or nY <> m_YPos Then
                         Select Case m_nCurrentColour
                             Case 1
@@ -711,14 +712,14 @@ Public Class dlgSpriteEdit
             Case MouseButtons.Right
                 If Not chkMulti.Checked Then
                     nX = CInt(Int(e.X / 16)) : nY = CInt(Int(e.Y / 16))
-                    If nX > 24 Or nY > 21 Or nX < 0 Or nY < 0 Then Return
+                    If nX > 23 Or nY > 20 Or nX < 0 Or nY < 0 Then Return
                     If nX <> m_XPos Or nY <> m_YPos Then
                         FrmMain.m_oSprites.m_oSpritesColl.Item(m_nCurrentSprite).Update(nY, nX, False)
                         m_XPos = nX : m_YPos = nY
                     End If
                 Else
                     nX = CInt(Int(e.X / 32)) : nY = CInt(Int(e.Y / 16))
-                    If nX > 24 Or nY > 21 Or nX < 0 Or nY < 0 Then Return
+                    If nX > 11 Or nY > 20 Or nX < 0 Or nY < 0 Then Return
                     If nX <> m_XPos Or nY <> m_YPos Then
                         FrmMain.m_oSprites.m_oSpritesColl.Item(m_nCurrentSprite).Update(nY, nX * 2, False)
                         FrmMain.m_oSprites.m_oSpritesColl.Item(m_nCurrentSprite).Update(nY, (nX * 2) + 1, False)
@@ -976,7 +977,7 @@ Public Class dlgSpriteEdit
                     Dim val2 As Integer
                     'can be of form $00 or 0 (hex or decimal)
                     If InStr(szTemp, "$", CompareMethod.Text) > 0 Then
-                        szTemp = Microsoft.VisualBasic.Right(szTemp, 2) 'drop "$"
+                        szTemp = Replace(szTemp, "$", "") 'drop "$"
                         val2 = ToInt32(szTemp, 16)
                     Else
                         val2 = CInt(Val(szTemp))
@@ -987,7 +988,11 @@ Public Class dlgSpriteEdit
                     szTemp = ""
                 Case " "
                 Case ":" 'finished
-                    nData = Val(szTemp)
+                    If InStr(szTemp, "$", CompareMethod.Text) > 0 Then
+                        nData = ToInt32(Replace(szTemp, "$", ""), 16)
+                    Else
+                        nData = Val(szTemp)
+                    End If
                     If nData < 0 Or nData > 255 Then bValid = False : Exit While
                     SpriteData.byData(nLoop) = CType(nData, Byte) : nLoop += 1 : SpriteData.nCount = CByte(nLoop)
                     bFinished = False
@@ -1001,7 +1006,7 @@ Public Class dlgSpriteEdit
                 nData = Val(szTemp)
                 'can be of form $00 or 0 (hex or decimal)
                 If InStr(szTemp, "$", CompareMethod.Text) > 0 Then
-                    szTemp = Microsoft.VisualBasic.Right(szTemp, 2) 'drop "$"
+                    szTemp = Replace(szTemp, "$", "") 'drop "$"
                     nData = ToInt32(szTemp, 16)
                 Else
                     nData = Val(szTemp)
@@ -1037,7 +1042,7 @@ Public Class dlgSpriteEdit
 
         'import sprites
         For nSpriteLoop = 0 To nSprites - 1 'for each sprite
-            For nLoop = 0 To 63 'for 63 bytes of data
+            For nLoop = 0 To 62 'for 63 bytes of data
                 m_oTempSprites.StoreData(nCurrentSprite, FrmMain.m_oMemory.m_byRAM(nStartAddress + nLoop))
             Next
             'setup for the next sprite
