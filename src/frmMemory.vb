@@ -205,9 +205,9 @@ Public Class frmMemory
             ' Insert the text in to the edit control.
             txtMemory.Text = sb.ToString
 
-            ' If the horizontal scroll position could be set...
-            If (SetScrollPos(txtMemory.Handle, 0, scrollpos, True) <> -1) Then
-                PostMessageA(txtMemory.Handle, &H114, 4 + &H10000 * scrollpos, 0)
+            ' If the vertical scroll position could be set...
+            If (SetScrollPos(txtMemory.Handle, 1, scrollpos, True) <> -1) Then
+                PostMessageA(txtMemory.Handle, &H115, 4 + &H10000 * scrollpos, 0)
             Else
                 ' The data could not be scrolled.
                 MsgBox("Can't set info (Err: " & Marshal.GetLastWin32Error() & ")")
