@@ -222,7 +222,7 @@ Partial Public Class frmProgram
             intPos = InStr(m_nLastFindPos + 2, txtProgram.Text, m_szLastFind, CompareMethod.Text) - 1
             intLength = Len(m_szLastFind)
 
-            If intPos > 0 Then
+            If intPos >= 0 Then
 
                 With txtProgram
                     .SelectionStart = intPos
@@ -233,9 +233,9 @@ Partial Public Class frmProgram
 
             ElseIf m_nLastFindPos > 0 Then
 
-                ' Puts the search position back near the start, so the next Find Next wraps around
-                ' instead of staying past the last match.
-                m_nLastFindPos = 1
+                ' Puts the search position back before the start, so the next Find Next wraps around
+                ' to the first character instead of staying past the last match.
+                m_nLastFindPos = -1
                 Trace.WriteLine("FINISHED")
             End If
 
@@ -393,9 +393,12 @@ Partial Public Class frmProgram
                         strFileReaderStream.Close()
                     End Using
                 Catch ex As Exception
+                    FrmMain.oTrace.TraceError(ex.Message)
+                    Exit Sub
                 End Try
             Else
                 FrmMain.oTrace.TraceError("temp file error")
+                Exit Sub
             End If
         End If
 
@@ -437,7 +440,7 @@ Partial Public Class frmProgram
 
         FrmMain.ToolStripProgressBar1.Minimum = 0
         ' The progress bar moves one step per listing index, from 0 to nListingsEnd.
-        FrmMain.ToolStripProgressBar1.Maximum = nListingsEnd
+        FrmMain.ToolStripProgressBar1.Maximum = Math.Max(0, nListingsEnd)
         FrmMain.ToolStripProgressBar1.Step = 1
 
         oPrg.m_oBasic.LoadScreenCodes()
@@ -628,8 +631,8 @@ Partial Public Class frmProgram
         Dim oExportDlg As New dlgExportBin
         Dim nStartAddr, nLength As Integer
         Dim szFileName As String
-        Dim binWriter As System.IO.BinaryWriter
-        Dim fsFileStream As System.IO.FileStream
+        Dim binWriter As System.IO.BinaryWriter = Nothing
+        Dim fsFileStream As System.IO.FileStream = Nothing
         Dim byWrite As Byte
 
         ' save the current selection and "deselect" the text in the code editor textbox if present
@@ -706,6 +709,11 @@ Partial Public Class frmProgram
                 End If
 
             Catch ex As Exception
+                MessageBox.Show("Export failed. " & ex.Message, My.Settings.cfgAppName, _
+                                MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Finally
+                If binWriter IsNot Nothing Then binWriter.Close()
+                If fsFileStream IsNot Nothing Then fsFileStream.Close()
             End Try
 
         End If
