@@ -186,6 +186,7 @@ Partial Public Class frmProgram
                     n += 1
                     byNewByteData.nCount = n
                     bNext = False
+                    Exit Do
                 Case Else
                     If IsNumeric(szData(nDataPos)) Then
                         szTmp = szTmp & (szData(nDataPos))
@@ -401,6 +402,7 @@ Partial Public Class frmProgram
                     n += 1
                     bySNewByteData.nCount = n
                     bNext = False
+                    Exit Do
                 Case Else
                     If IsNumeric(szData(nDataPos)) Then
                         szTmp = szTmp & (szData(nDataPos))
@@ -452,9 +454,9 @@ Partial Public Class frmProgram
         nTo = 0
 
         Dim szReturn As String = ""
-        ' The loop stops one element short of the end of Lines; with a trailing newline that last
-        ' element is the empty string. FOR is counted at most once per line.
-        For nLineCnt = 0 To szLines.GetUpperBound(0) - 1
+        ' The loop runs to the end of Lines; with a trailing newline the last element is the
+        ' empty string. FOR is counted at most once per line.
+        For nLineCnt = 0 To szLines.GetUpperBound(0)
             Dim i As Integer
             Dim j As Integer
 
@@ -471,7 +473,8 @@ Partial Public Class frmProgram
             i = 0
             j = InStr(szText, "TO", CompareMethod.Text)
             i = InStr(szText, "GOTO", CompareMethod.Text)
-            ' Only the first TO on a line is checked. Mid$ takes four characters starting two
+            If j > 1 AndAlso Mid$(szText, j - 1, 4) = "STOP" Then j = InStr(j + 2, szText, "TO", CompareMethod.Text)
+            ' Only the first TO on a line outside a STOP is checked. Mid$ takes four characters starting two
             ' before it, so a TO inside GOTO reads back as "GOTO". Under Option Compare Text that
             ' test ignores case.
             If j > 0 Then
@@ -526,7 +529,7 @@ Partial Public Class frmProgram
         nData = 0
 
         Dim szReturn As String = ""
-        For nLineCnt = 0 To szLines.GetUpperBound(0) - 1
+        For nLineCnt = 0 To szLines.GetUpperBound(0)
 
             szText = StripQuotesAndREM(szLines(nLineCnt))
 
@@ -562,7 +565,7 @@ Partial Public Class frmProgram
         nReturn = 0
 
         Dim szReturn As String = ""
-        For nLineCnt = 0 To szLines.GetUpperBound(0) - 1
+        For nLineCnt = 0 To szLines.GetUpperBound(0)
 
             szText = StripQuotesAndREM(szLines(nLineCnt))
 
@@ -709,6 +712,7 @@ Partial Public Class frmProgram
                     ElseIf szLine(0) <> "!" Then
                         'don't comment a line that is already a comment
                         szLine = "!-" & szLines(nLine)
+                        nCommentCntr += 1
                     End If
                 Else
                     ' The "!-" prefix goes on the untrimmed line, keeping its indentation, while
@@ -723,16 +727,16 @@ Partial Public Class frmProgram
             End If
         Next
         ' Setting Text resets the selection, so m_nSelStart and m_nSelLength are adjusted below to
-        ' follow the inserted text. Every element, the last included, is followed by vbCrLf.
+        ' follow the inserted text. Every element except the last is followed by vbCrLf.
         txtProgram.Text = ""
         For nLine = 0 To szLines.GetUpperBound(0)
-            txtProgram.Text = txtProgram.Text & szLines(nLine) & vbCrLf
+            txtProgram.Text = txtProgram.Text & szLines(nLine) & If(nLine < szLines.GetUpperBound(0), vbCrLf, "")
 
         Next
 
-        If Constants.SetScrollPos(txtProgram.Handle, 0, nAmtScrolled, True) <> -1 Then
+        If Constants.SetScrollPos(txtProgram.Handle, 1, nAmtScrolled, True) <> -1 Then
 
-            Constants.PostMessageA(txtProgram.Handle, 276, 4 + 65536 * nAmtScrolled, 0)
+            Constants.PostMessageA(txtProgram.Handle, 277, 4 + 65536 * nAmtScrolled, 0)
         Else
             MsgBox("Can't set info (Err: " & Marshal.GetLastWin32Error() & ")")
         End If
@@ -817,12 +821,12 @@ Partial Public Class frmProgram
         Next
         txtProgram.Text = ""
         For nLine = 0 To szLines.GetUpperBound(0)
-            txtProgram.Text = txtProgram.Text & szLines(nLine) & vbCrLf
+            txtProgram.Text = txtProgram.Text & szLines(nLine) & If(nLine < szLines.GetUpperBound(0), vbCrLf, "")
 
         Next
 
-        If Constants.SetScrollPos(txtProgram.Handle, 0, nAmtScrolled, True) <> -1 Then
-            Constants.PostMessageA(txtProgram.Handle, 276, 4 + 65536 * nAmtScrolled, 0)
+        If Constants.SetScrollPos(txtProgram.Handle, 1, nAmtScrolled, True) <> -1 Then
+            Constants.PostMessageA(txtProgram.Handle, 277, 4 + 65536 * nAmtScrolled, 0)
         Else
             MsgBox("Can't set info (Err: " & Marshal.GetLastWin32Error() & ")")
         End If
@@ -830,12 +834,12 @@ Partial Public Class frmProgram
         'Adjust selection
         If nCommentCntr > 0 Then
             ' The same steps as in CreateComments, subtracted.
-            m_nSelStart = m_nSelStart - 2
+            m_nSelStart = Math.Max(m_nSelStart - 2, 0)
             m_nSelLength = m_nSelLength - (2 * (nCommentCntr - 1))
         End If
 
         If nRemCntr > 0 Then
-            m_nSelStart = m_nSelStart - 4
+            m_nSelStart = Math.Max(m_nSelStart - 4, 0)
             m_nSelLength = m_nSelLength - (4 * (nRemCntr - 1))
         End If
 
