@@ -69,16 +69,16 @@ Partial Public Class frmProgram
         ' Rebuild the text box
         txtProgram.Text = ""
         For lLine = 0 To sLines.GetUpperBound(0)
-            ' Every line, the last one included, is followed by vbCrLf, so the rebuilt text always
-            ' ends with a line break.
-            txtProgram.Text &= sLines(lLine) & vbCrLf
+            ' Every line except the last is followed by vbCrLf, so the rebuilt text ends with a
+            ' line break only when the original text did.
+            txtProgram.Text &= sLines(lLine) & If(lLine < sLines.GetUpperBound(0), vbCrLf, "")
         Next
 
         ' Restore the scroll position
-        If (SetScrollPos(txtProgram.Handle, 0, Retval, True) <> -1) Then
+        If (SetScrollPos(txtProgram.Handle, 1, Retval, True) <> -1) Then
             ' This argument is packed the same way as above. It uses the position read before the
             ' text was replaced, because assigning Text moves the view back to the top.
-            PostMessageA(txtProgram.Handle, 276, 4 + (&H10000 * Retval), 0)
+            PostMessageA(txtProgram.Handle, 277, 4 + (&H10000 * Retval), 0)
         Else
             MsgBox("Can't set info (Err: " & Marshal.GetLastWin32Error() & ")")
         End If
@@ -157,12 +157,12 @@ Partial Public Class frmProgram
         ' Rebuild the text box
         txtProgram.Text = ""
         For lLine = 0 To sLines.GetUpperBound(0)
-            txtProgram.Text &= sLines(lLine) & vbCrLf
+            txtProgram.Text &= sLines(lLine) & If(lLine < sLines.GetUpperBound(0), vbCrLf, "")
         Next
 
         ' Restore the scroll position
-        If (SetScrollPos(txtProgram.Handle, 0, Retval, True) <> -1) Then
-            PostMessageA(txtProgram.Handle, 276, 4 + (&H10000 * Retval), 0)
+        If (SetScrollPos(txtProgram.Handle, 1, Retval, True) <> -1) Then
+            PostMessageA(txtProgram.Handle, 277, 4 + (&H10000 * Retval), 0)
         Else
             MsgBox("Can't set info (Err: " & Marshal.GetLastWin32Error() & ")")
         End If
@@ -171,7 +171,7 @@ Partial Public Class frmProgram
         If (lUncommentedLinesCnt > 0) Then
 
             ' Reset the selection (adjust for the comment chars being removed!)
-            m_nSelStart -= 1
+            If (m_nSelStart > 0) Then m_nSelStart -= 1
             ' This mirrors the commenting case: three lines uncommented gives start -1 and length
             ' -2.
             m_nSelLength -= 1 * (lUncommentedLinesCnt - 1)
@@ -500,6 +500,7 @@ Partial Public Class frmProgram
         FrmMain.ToolStripButton4.Visible = True
         FrmMain.ToolStripButton5.Visible = False
         FrmMain.ToolStripButton6.Visible = False
+        FrmMain.ToolStripButtonGenAndLoad.Visible = False
         FrmMain.ToolStripButton7.Visible = True
         FrmMain.ToolStripButton8.Visible = True
         FrmMain.ToolStripButton9.Visible = True
