@@ -56,7 +56,7 @@ Partial Public Class frmProgram
             Loop
 
             'Find first numeric
-            j = CharIndex
+            j = CharIndex + 1
             ' The forward scan accepts only letters and digits. A $, % or @ prefix is therefore
             ' picked up only by the backward scan.
             Do Until ((j > txtProgram.Text.Length))
@@ -72,6 +72,7 @@ Partial Public Class frmProgram
                         j -= 1
                         Exit Do
                     Case Else
+                        j -= 1
                         Exit Do
                 End Select
             Loop
@@ -96,8 +97,8 @@ Partial Public Class frmProgram
                 Case "$"
                     szTemp = szTemp.Replace("$", "")
                     ' Replace removes every $, not only the prefix. A digit that is invalid for
-                    ' the radix throws FormatException, which exits without touching the current
-                    ' tooltip.
+                    ' the radix throws FormatException, which clears the current tooltip and
+                    ' exits.
                     nValue = Convert.ToInt32(szTemp, 16)
                     szBinValue = "Bin :" & Convert.ToString(nValue, 2)
                     szOctValue = "Oct :" & Convert.ToString(nValue, 8)
@@ -185,8 +186,12 @@ Partial Public Class frmProgram
             End If
 
         Catch ex As System.ArgumentException
+            ToolTip1.RemoveAll()
+            m_szLastToolTip = ""
             Exit Sub
         Catch ex As System.FormatException
+            ToolTip1.RemoveAll()
+            m_szLastToolTip = ""
             Exit Sub
         End Try
     End Sub
@@ -228,20 +233,22 @@ Partial Public Class frmProgram
         Try
             szLineReturnValue = ""
             i = 0
-            ' This loop ends only on cancellation or on an exception. Any exception ends scanning
-            ' without a message.
+            ' This loop ends only on cancellation. An exception in a pass is traced, and the next
+            ' pass runs after the pause.
             Do
+                Try
                 Trace.Write("Scanning...")
                 If workerLink.CancellationPending = True Then
                     Exit Sub
                 End If
-                szAllLines = txtProgram.Lines()
+                szAllLines = CType(txtProgram.Invoke(New Func(Of String())(Function() txtProgram.Lines())), String())
 
                 szVar = ""
                 szValue = ""
 
                 ' Every pass rebuilds the list from scratch, so deleted definitions disappear on
                 ' the next pass.
+                SyncLock cVars
                 cVars.Clear()
 
                 For nLoop = 0 To szAllLines.GetUpperBound(0)
@@ -277,11 +284,15 @@ Partial Public Class frmProgram
                         End If
                     End If
                 Next
+                End SyncLock
 
                 szLineReturnValue = String.Format("Finished. Found {0} variables", cVars.Count)
                 System.Diagnostics.Trace.WriteLine(szLineReturnValue)
                 ' Passes run every 5 seconds. Cancellation is checked only at the top of the loop,
                 ' so stopping can take up to that long.
+                Catch exPass As Exception
+                    Trace.WriteLine(exPass.Message)
+                End Try
                 System.Threading.Thread.Sleep(5000)
             Loop
         Catch ex As Exception
@@ -291,6 +302,7 @@ Partial Public Class frmProgram
 
     Private Function FindVariableValue(ByVal szVariable As String, ByRef szValue As String) As Boolean
         Dim result As Boolean = False
+        SyncLock cVars
         For Each Var As cAsmVar In cVars
             ' Under Option Compare Text this match ignores case. With duplicate names, the first
             ' definition wins.
@@ -299,6 +311,7 @@ Partial Public Class frmProgram
                 Return True
             End If
         Next
+        End SyncLock
 
         ' When no name matches, szValue is left as the caller passed it.
         Return result
