@@ -317,7 +317,7 @@ Partial Class frmTools
         '
         'HelpProvider1
         '
-        Me.HelpProvider1.HelpNamespace = "C:\Documents and Settings\Evbetec\My Documents\_tmphhp\C64PrgGen.chm"
+        Me.HelpProvider1.HelpNamespace = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "C64PrgGen.chm")
         '
         'Button30
         '
