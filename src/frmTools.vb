@@ -307,6 +307,20 @@ Public Class frmTools
             ' Restoring m_byLastCode lets a following press of the same code fold into the code
             ' now at the end.
             m_byLastCode = m_oBasic.GetScreenCode(strLastCode)
+            ' The code now at the end also supplies the single form and count used by later folds.
+            m_nLastCodeCount = 1
+            m_strLastCode = strLastCode
+            nLoc = InStr(strLastCode, "*")
+            If nLoc > 0 Then
+                If My.Settings.cfgCodeFormatRight = True Then
+                    nLoc = InStrRev(strLastCode, "*")
+                    m_nLastCodeCount = Val(Mid(strLastCode, nLoc + 1))
+                    m_strLastCode = Microsoft.VisualBasic.Left(strLastCode, nLoc - 1) & "}"
+                Else
+                    m_nLastCodeCount = Val(Mid(strLastCode, 2))
+                    m_strLastCode = "{" & Mid(strLastCode, nLoc + 1)
+                End If
+            End If
         Else
             ' With the text empty, -1 matches no byte, so the next press appends.
             m_byLastCode = -1
@@ -382,7 +396,7 @@ Public Class frmTools
                     byCode = i + 64
                 Case 32 To 63
                     byCode = i
-                Case 64 To 93
+                Case 64 To 94
                     byCode = i + 128
                 Case 95
                     byCode = i + 128
@@ -787,6 +801,8 @@ Public Class frmTools
     Private Sub dgScreenCodes_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgScreenCodes.CellContentDoubleClick
         Dim nRow As Integer
         nRow = e.RowIndex
+        ' The column header reports -1 and adds no code.
+        If nRow < 0 Then Exit Sub
         ' Row indexes run from 0 to 127, inside the Byte range CByte accepts.
         Dim byCode As Byte = CByte(nRow)
         ' Same mapping as InitScreenCodeGrid, so the code added is the one shown in the clicked
@@ -797,7 +813,7 @@ Public Class frmTools
                 byCode = byCode + 64
             Case 32 To 63
                 byCode = byCode
-            Case 64 To 93
+            Case 64 To 94
                 byCode = byCode + 128
             Case 95
                 byCode = byCode + 128
