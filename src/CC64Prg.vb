@@ -434,7 +434,7 @@ exit_read:
 
                     FrmMain.Text = My.Settings.cfgAppName + " - " + FileName
                 Else
-                    MessageBox.Show("Can''t find requested file.",
+                    MessageBox.Show("Can't find requested file.",
                         My.Settings.cfgAppName, MessageBoxButtons.OK,
                         MessageBoxIcon.Information)
                 End If
@@ -777,7 +777,7 @@ exit_read:
                 FrmMain.Text = My.Settings.cfgAppName + " - " + szfile
 
             Else
-                MessageBox.Show("Can''t find requested file.",
+                MessageBox.Show("Can't find requested file.",
                     My.Settings.cfgAppName,
                     MessageBoxButtons.OK,
                     MessageBoxIcon.Information)

@@ -58,7 +58,7 @@ Public Class CSprites
                         If szLine = "<?xml version=""1.0"" encoding=""utf-8""?>" Then
                             LoadFromXMLFile(szFilename)
                         Else
-                            MessageBox.Show("This isn''t a valid sprite file.", My.Settings.cfgAppName, _
+                            MessageBox.Show("This isn't a valid sprite file.", My.Settings.cfgAppName, _
                                 MessageBoxButtons.OK, _
                                 MessageBoxIcon.Information)
                             Return (False)

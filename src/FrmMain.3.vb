@@ -382,7 +382,7 @@ Partial Public Class FrmMain
                     MessageBox.Show("Invalid File size. (must be 1 - 65535 bytes).", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Else
-                MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End If
     End Sub
@@ -765,7 +765,7 @@ Partial Public Class FrmMain
 
             frmchild.Text = FileName
         Else
-            MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         End If
     End Sub
@@ -807,7 +807,7 @@ Partial Public Class FrmMain
 
                 frmchild.Text = strFileName
             Else
-                MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End If
     End Sub
@@ -852,7 +852,7 @@ Partial Public Class FrmMain
 
                 frmchild.Text = strFileName
             Else
-                MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End If
 
@@ -891,7 +891,7 @@ Partial Public Class FrmMain
 
             frmchild.Text = FileName
         Else
-            MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
 

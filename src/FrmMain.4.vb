@@ -45,7 +45,7 @@ Partial Public Class FrmMain
                 oTrace.Trace(szTmpPath)
                 newMDIChild.Text = FileName
             Else
-                MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End If
     End Sub
@@ -72,7 +72,7 @@ Partial Public Class FrmMain
             oTrace.Trace(szTmpPath)
             newMDIChild.Text = FileName
         Else
-            MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
 
@@ -110,7 +110,7 @@ Partial Public Class FrmMain
                 oTrace.Trace(szTmpPath)
                 newMDIChild.Text = FileName
             Else
-                MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End If
     End Sub
@@ -143,7 +143,7 @@ Partial Public Class FrmMain
             oTrace.Trace(szTmpPath)
             newMDIChild.Text = FileName
         Else
-            MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
 
@@ -184,7 +184,7 @@ Partial Public Class FrmMain
                 oTrace.Trace(szTmpPath)
                 newMDIChild.Text = FileName
             Else
-                MessageBox.Show("Can''t find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Can't find requested file.", My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End If
     End Sub
@@ -343,7 +343,7 @@ Partial Public Class FrmMain
                     Exit For
                 Else
                     ' Handle error...
-                    szError = "Can''t find requested tool." & vbNewLine & ControlChars.Quote & szPath & ControlChars.Quote
+                    szError = "Can't find requested tool." & vbNewLine & ControlChars.Quote & szPath & ControlChars.Quote
                     MessageBox.Show(szError, My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             End If

@@ -876,7 +876,7 @@ Partial Public Class frmProgram
                     Process.Start(szExePath, szParams)
                     Exit For
                 Else
-                    szError = "Can''t find requested tool." & vbCrLf & Chr(34) & szExePath & Chr(34)
+                    szError = "Can't find requested tool." & vbCrLf & Chr(34) & szExePath & Chr(34)
                     MessageBox.Show(szError, My.Settings.cfgAppName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             End If
