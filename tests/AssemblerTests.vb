@@ -193,9 +193,12 @@ Public Class AssemblerTests
     Public Sub HoveringNumberShowsItsValues()
         Dim oWin As frmProgram = NewAsm(vbTab & "LDA $C000")
         C64PrgGen.My.Settings.cfgShowAssyTooltip = True
-        Cursor.Position = oWin.txtProgram.PointToScreen(oWin.txtProgram.GetPositionFromCharIndex(7) + New Drawing.Size(2, 3))
-        Raise(oWin.txtProgram, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 0))
-        Assert.Contains("Dec :49152", oWin.ToolTip1.GetToolTip(oWin.txtProgram))
+        ' The first digit after the $ counts as much as any other.
+        For Each nChar As Integer In {6, 7}
+            Cursor.Position = oWin.txtProgram.PointToScreen(oWin.txtProgram.GetPositionFromCharIndex(nChar) + New Drawing.Size(2, 3))
+            Raise(oWin.txtProgram, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 0))
+            Assert.Contains("Dec :49152", oWin.ToolTip1.GetToolTip(oWin.txtProgram))
+        Next
     End Sub
 
 End Class

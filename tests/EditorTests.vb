@@ -134,7 +134,7 @@ Public Class EditorTests
         Click(oEditor.ToolStripMenuItemCommentSel)
         Assert.Equal({"10 REM PRINT", "20 REM END"}, oEditor.txtProgram.Lines.Take(2))
         Click(oEditor.ToolStripMenuItemUnCommentSel)
-        Assert.Equal({"10 PRINT", "20 END"}, oEditor.txtProgram.Lines.Take(2))
+        Assert.Equal("10 PRINT" & vbCrLf & "20 END", oEditor.txtProgram.Text)
         Click(oMain.AssemblerProgramToolStripMenuItem)
         oEditor = Editor(oMain)
         oEditor.txtProgram.Text = "  lda #1" & vbCrLf & "  rts"
@@ -142,7 +142,12 @@ Public Class EditorTests
         Click(oEditor.ToolStripMenuItemCommentSel)
         Assert.Equal({";  lda #1", "  rts"}, oEditor.txtProgram.Lines.Take(2))
         Click(oEditor.ToolStripMenuItemUnCommentSel)
-        Assert.Equal({"  lda #1", "  rts"}, oEditor.txtProgram.Lines.Take(2))
+        Assert.Equal("  lda #1" & vbCrLf & "  rts", oEditor.txtProgram.Text)
+        ' A comment mark at the very start of the text is taken away too.
+        oEditor.txtProgram.Text = ";lda #1"
+        oEditor.txtProgram.Select(0, 0)
+        Click(oEditor.ToolStripMenuItemUnCommentSel)
+        Assert.Equal("lda #1", oEditor.txtProgram.Text)
     End Sub
 
     <Fact>

@@ -71,6 +71,9 @@ Public Class MemoryTests
         Answer(Sub() Click(oMain.LoadToolStripMenuItem), Press("No"), Fill("txtAddress", "$2000"), FileName(szFile))
         Assert.Equal(New Byte() {0, &HC0, 1, 2, 3}, oMain.m_oMemory.m_byRAM.Skip(&H2000).Take(5).ToArray())
         Assert.Contains("2000  00 C0 01 02  03 00", oMain.m_frmMemoryChild.txtMemory.Text)
+        ' What does not fit below the end of memory is left out.
+        Answer(Sub() Click(oMain.LoadToolStripMenuItem), Press("No"), Fill("txtAddress", "$FFFE"), FileName(szFile))
+        Assert.Equal(New Byte() {0, &HC0}, oMain.m_oMemory.m_byRAM.Skip(&HFFFE).ToArray())
     End Sub
 
     <Fact>

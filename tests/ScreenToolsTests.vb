@@ -14,6 +14,9 @@ Public Class ScreenToolsTests
         AnswerDialog(Of frmTools)(Sub() Click(oEditor.ToolStripMenuItemScreenCodeBuilder),
                                   Sub(oTools)
                                       oTools.Button9.PerformClick()
+                                      ' Once the last code is deleted, the one before it counts on.
+                                      oTools.Button6.PerformClick()
+                                      oTools.Button29.PerformClick()
                                       oTools.Button9.PerformClick()
                                       oTools.Button9.PerformClick()
                                       oTools.Button6.PerformClick()

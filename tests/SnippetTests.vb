@@ -33,14 +33,15 @@ Public Class SnippetTests
                                                                            Sub(oNew)
                                                                                oNew.cboType.SelectedIndex = Constants.SnippetTypes.snpMisc
                                                                                oNew.txtDescription.Text = "My Border Flash"
-                                                                               oNew.txtCode.Text = "!1 POKE 53280,X" & vbCrLf & "X=X+1" & vbCrLf & "IF X<16 GOTO !1" & vbCrLf & "PRINT ""DONE"" : REM A&B"
+                                                                               oNew.txtCode.Text = "!1 POKE 53280,X" & vbCrLf & vbCrLf & "X=X+1" & vbCrLf & "IF X<16 GOTO !1" & vbCrLf & "PRINT ""DONE"" : REM A&B"
                                                                                oNew.OK_Button.PerformClick()
                                                                            End Sub)
                                             Preview(oDialog, "My Border Flash")
                                             oDialog.txtStartLine.Text = "1000"
                                             oDialog.OK_Button.PerformClick()
                                         End Sub)
-        Dim szFirst As String = "1000 POKE 53280,X" & vbCrLf & "1010 X=X+1" & vbCrLf & "1020 IF X<16 GOTO 1000" & vbCrLf & "1030 PRINT ""DONE"" : REM A&B" & vbCrLf
+        ' The blank line is dropped but keeps its number, also once the snippet is read back from the file.
+        Dim szFirst As String = "1000 POKE 53280,X" & vbCrLf & "1020 X=X+1" & vbCrLf & "1030 IF X<16 GOTO 1000" & vbCrLf & "1040 PRINT ""DONE"" : REM A&B" & vbCrLf
         Assert.Equal(szFirst, oWindow.txtProgram.Text)
         Assert.Contains("<description>My Border Flash</description>", File.ReadAllText(Path.Combine(TestFolder, "snippets.xml")))
         ' Inserted again from line 10, a text shorter than the one the dialog copied before.
@@ -50,7 +51,7 @@ Public Class SnippetTests
                                             oDialog.txtStartLine.Text = "10"
                                             oDialog.OK_Button.PerformClick()
                                         End Sub)
-        Assert.Equal(szFirst & "10 POKE 53280,X" & vbCrLf & "20 X=X+1" & vbCrLf & "30 IF X<16 GOTO 10" & vbCrLf & "40 PRINT ""DONE"" : REM A&B" & vbCrLf, oWindow.txtProgram.Text)
+        Assert.Equal(szFirst & "10 POKE 53280,X" & vbCrLf & "30 X=X+1" & vbCrLf & "40 IF X<16 GOTO 10" & vbCrLf & "50 PRINT ""DONE"" : REM A&B" & vbCrLf, oWindow.txtProgram.Text)
     End Sub
 
     <Fact>

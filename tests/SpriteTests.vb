@@ -25,10 +25,16 @@ Public Class SpriteTests
                                     MouseAt(oEdit.pbSprite, MouseButtons.Left, 23 * 16 + 5, 20 * 16 + 5)
                                     MouseAt(oEdit.pbSprite, MouseButtons.Left, 16 + 5, 5)
                                     MouseAt(oEdit.pbSprite, MouseButtons.Right, 5, 5)
+                                    ' Paste gives the sprite as it was copied, not as it was edited after.
+                                    oEdit.btnCopy.PerformClick()
+                                    MouseAt(oEdit.pbSprite, MouseButtons.Right, 16 + 5, 5)
+                                    oEdit.btnNew.PerformClick()
+                                    oEdit.btnPaste.PerformClick()
                                 End Sub)
-        Assert.Equal(1, oMain.m_oSprites.GetNumSprites())
-        Assert.Equal(&H400000L, oMain.m_oSprites.GetData(1, 0))
+        Assert.Equal(2, oMain.m_oSprites.GetNumSprites())
+        Assert.Equal(0L, oMain.m_oSprites.GetData(1, 0))
         Assert.Equal(1L, oMain.m_oSprites.GetData(1, 20))
+        Assert.Equal(&H400000L, oMain.m_oSprites.GetData(2, 0))
     End Sub
 
     <Fact>
@@ -51,12 +57,15 @@ Public Class SpriteTests
                                     oEdit.btnNew.PerformClick()
                                     oEdit.txtDescription.Text = "ball"
                                     MouseAt(oEdit.pbSprite, MouseButtons.Left, 5, 5)
+                                    oEdit.btnNew.PerformClick()
+                                    oEdit.txtDescription.Text = "bat & ball"
                                     AnswerFileDialog(Sub() Click(oEdit.ToFileToolStripMenuItem), szFile)
                                 End Sub)
         oMain.m_oSprites.DeleteAllSprites()
         EditFromMainMenu(oMain, Sub(oEdit) AnswerFileDialog(Sub() Click(oEdit.FromFileToolStripMenuItem), szFile))
-        Assert.Equal(1, oMain.m_oSprites.GetNumSprites())
+        Assert.Equal(2, oMain.m_oSprites.GetNumSprites())
         Assert.Equal("BALL", oMain.m_oSprites.GetSpriteDescription(1))
+        Assert.Equal("BAT & BALL", oMain.m_oSprites.GetSpriteDescription(2))
         Assert.Equal(&H800000L, oMain.m_oSprites.GetData(1, 0))
     End Sub
 
