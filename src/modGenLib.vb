@@ -1,4 +1,4 @@
-''' <summary>General helpers of the main window (FrmMain.3.vb imports it).</summary>
+''' <summary>General helpers of the main window (FrmMain.MenuHandlers.vb imports it).</summary>
 Public Module modGenLib
 
     ''' <summary>
