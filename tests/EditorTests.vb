@@ -1,5 +1,5 @@
 ''' <summary>
-''' Editor windows and their files (issue 3): new, open, save, recent files, edit, find, windows.
+''' Editor windows and their files: new, open, save, recent files, edit, find, windows.
 ''' </summary>
 Public Class EditorTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Screen Code Builder, Screen Calculator, Puzzle and About (issue 14).
+''' Screen Code Builder, Screen Calculator, Puzzle and About.
 ''' </summary>
 Public Class ScreenToolsTests
 
