@@ -94,24 +94,24 @@ Public Class CMemory
             Dim sFile As String = oSaveFile.FileName
             Dim oBinFileStream As New FileStream(sFile, FileMode.Create, FileAccess.Write)
             Dim nIndex As Integer
-            Dim oBinReader As BinaryWriter = New BinaryWriter(oBinFileStream)
-            Dim bReadSuccess As Boolean
+            Dim oBinWriter As BinaryWriter = New BinaryWriter(oBinFileStream)
+            Dim bWriteSuccess As Boolean
 
-            bReadSuccess = True
+            bWriteSuccess = True
             Try
                 ' The header is low byte first, so &HC000 is written as &H00 then &HC0.
                 If bIncludeStartAddress Then
-                    oBinReader.Write(CByte(nStartAddress And &HFF))
-                    oBinReader.Write(CByte(nStartAddress \ 256))
+                    oBinWriter.Write(CByte(nStartAddress And &HFF))
+                    oBinWriter.Write(CByte(nStartAddress \ 256))
                 End If
                 For nIndex = nStartAddress To nEndAddress
-                    oBinReader.Write(m_byRAM(nIndex))
+                    oBinWriter.Write(m_byRAM(nIndex))
                 Next
             Catch ex As  _
                 EndOfStreamException
-                bReadSuccess = False
+                bWriteSuccess = False
             Finally
-                oBinReader.Close()
+                oBinWriter.Close()
 
                 oBinFileStream.Close()
             End Try

@@ -167,7 +167,7 @@ ExitOKClick:
         Me.Close()
     End Sub
 
-    Private Sub dlgGetSpriteFromMemory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgGetCharDataFromMemory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' - - - - - - - - - - - - - - - - - - - - - - - - - 
     End Sub
 
