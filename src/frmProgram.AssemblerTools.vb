@@ -241,7 +241,7 @@ Partial Public Class frmProgram
                 If workerLink.CancellationPending = True Then
                     Exit Sub
                 End If
-                szAllLines = CType(txtProgram.Invoke(New Func(Of String())(Function() txtProgram.Lines())), String())
+                szAllLines = txtProgram.Invoke(New Func(Of String())(Function() txtProgram.Lines()))
 
                 szVar = ""
                 szValue = ""
