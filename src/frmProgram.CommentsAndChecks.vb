@@ -727,12 +727,8 @@ Partial Public Class frmProgram
             End If
         Next
         ' Setting Text resets the selection, so m_nSelStart and m_nSelLength are adjusted below to
-        ' follow the inserted text. Every element except the last is followed by vbCrLf.
-        txtProgram.Text = ""
-        For nLine = 0 To szLines.GetUpperBound(0)
-            txtProgram.Text = txtProgram.Text & szLines(nLine) & If(nLine < szLines.GetUpperBound(0), vbCrLf, "")
-
-        Next
+        ' follow the inserted text. The lines are joined by vbCrLf, as Lines split them.
+        txtProgram.Text = String.Join(vbCrLf, szLines)
 
         If Constants.SetScrollPos(txtProgram.Handle, 1, nAmtScrolled, True) <> -1 Then
 
@@ -819,11 +815,7 @@ Partial Public Class frmProgram
                 szLines(nLine) = szLine
             End If
         Next
-        txtProgram.Text = ""
-        For nLine = 0 To szLines.GetUpperBound(0)
-            txtProgram.Text = txtProgram.Text & szLines(nLine) & If(nLine < szLines.GetUpperBound(0), vbCrLf, "")
-
-        Next
+        txtProgram.Text = String.Join(vbCrLf, szLines)
 
         If Constants.SetScrollPos(txtProgram.Handle, 1, nAmtScrolled, True) <> -1 Then
             Constants.PostMessageA(txtProgram.Handle, 277, 4 + 65536 * nAmtScrolled, 0)

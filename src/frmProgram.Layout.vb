@@ -67,12 +67,9 @@ Partial Public Class frmProgram
         Next
 
         ' Rebuild the text box
-        txtProgram.Text = ""
-        For lLine = 0 To sLines.GetUpperBound(0)
-            ' Every line except the last is followed by vbCrLf, so the rebuilt text ends with a
-            ' line break only when the original text did.
-            txtProgram.Text &= sLines(lLine) & If(lLine < sLines.GetUpperBound(0), vbCrLf, "")
-        Next
+        ' The lines are joined by vbCrLf, so the rebuilt text ends with a line break only when
+        ' the original text did.
+        txtProgram.Text = String.Join(vbCrLf, sLines)
 
         ' Restore the scroll position
         If (SetScrollPos(txtProgram.Handle, 1, Retval, True) <> -1) Then
@@ -155,10 +152,7 @@ Partial Public Class frmProgram
         Next
 
         ' Rebuild the text box
-        txtProgram.Text = ""
-        For lLine = 0 To sLines.GetUpperBound(0)
-            txtProgram.Text &= sLines(lLine) & If(lLine < sLines.GetUpperBound(0), vbCrLf, "")
-        Next
+        txtProgram.Text = String.Join(vbCrLf, sLines)
 
         ' Restore the scroll position
         If (SetScrollPos(txtProgram.Handle, 1, Retval, True) <> -1) Then
