@@ -540,8 +540,7 @@ Partial Public Class FrmMain
             frmProg = ActiveMdiChild
         End If
 
-        ' The generator follows the program type of the active child. Other window types fall
-        ' back to ProgramMode, which is set by the most recent New handler.
+        ' The generator follows the program type of the active child.
         Select Case frmProg.m_szProgType
 
             Case "BASIC"
@@ -550,10 +549,8 @@ Partial Public Class FrmMain
             Case "ASSY"
                 frmProg.ToFileToolStripMenuItem1_Click(sender, e)
 
-            Case Else
-                If Me.ProgramMode = 4 Then
-                    frmProg.ToolStripMenuItem3_Click(sender, e)
-                End If
+            Case "PBASIC"
+                frmProg.ToolStripMenuItem3_Click(sender, e)
         End Select
 
     End Sub
