@@ -297,10 +297,10 @@ Partial Public Class dlgSIDToolBase
         ' If you need $D417's bit 7 to be set, you must switch to Resolution = 8
         ' Represents cutoff frequency 30Hz (0) - 12kHz (2047)
         txtFilterValue.Text = TrackBar2.Value.ToString
-        ' Remainder after dividing by 256, and then the whole 256s; a cutoff of 1000 puts 232 in
-        ' txtFilterHi and 3 in txtFilterLo.
-        txtFilterHi.Text = (TrackBar2.Value - Int(TrackBar2.Value / 256) * 256).ToString
-        txtFilterLo.Text = Int(TrackBar2.Value / 256).ToString
+        ' Remainder after dividing by 256, and then the whole 256s; a cutoff of 700 puts 188 in
+        ' txtFilterLo and 2 in txtFilterHi.
+        txtFilterLo.Text = (TrackBar2.Value - Int(TrackBar2.Value / 256) * 256).ToString
+        txtFilterHi.Text = Int(TrackBar2.Value / 256).ToString
 
         ' Note that $D416's upper 5 bits are wasted
         m_cSID.byCutoffLO = CType(txtFilterLo.Text, Byte)

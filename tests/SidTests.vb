@@ -25,6 +25,7 @@ Public Class SidTests
         oSid.cboOctave.Text = "4"
         oSid.cboNote.Text = "A"
         oSid.udResonance.Value = 9
+        Drag(oSid.TrackBar2, 700)
         oSid.chkFilterV1.Checked = True
         oSid.chkFiltLowPass.Checked = True
         oSid.chkGenV1.Checked = True
@@ -43,6 +44,8 @@ Public Class SidTests
         ' Voice 1 routed through the filter is bit 0 of $D417.
         Assert.Contains("REM FILTER RESONANCE VOICE 1", szBasic)
         Assert.Contains("POKE SB+23,145", szBasic)
+        ' The cutoff's low byte goes to $D415 and its high byte to $D416.
+        Assert.Contains("POKE SB+21,188: POKE SB+22,2", szBasic)
 
         oSid.optGenAssy.Checked = True
         oSid.RadioButton2.Checked = True
