@@ -58,7 +58,7 @@ Partial Public Class frmProgram
         nEndLine = szProgramCode.GetUpperBound(0)
 
         FrmMain.ToolStripProgressBar1.Minimum = 0
-        FrmMain.ToolStripProgressBar1.Maximum = nEndLine
+        FrmMain.ToolStripProgressBar1.Maximum = Math.Max(0, nEndLine)
         FrmMain.ToolStripProgressBar1.Step = 1
         oPrg.m_oBasic.LoadScreenCodes()
 
@@ -228,7 +228,7 @@ GenerationDone:
         End If
 
         FrmMain.ToolStripProgressBar1.Minimum = 0
-        FrmMain.ToolStripProgressBar1.Maximum = nEndLine
+        FrmMain.ToolStripProgressBar1.Maximum = Math.Max(0, nEndLine)
         FrmMain.ToolStripProgressBar1.Step = 1
         oPrg.m_oBasic.LoadScreenCodes()
 
@@ -392,7 +392,7 @@ GenerationDone:
         End If
 
         FrmMain.ToolStripProgressBar1.Minimum = 0
-        FrmMain.ToolStripProgressBar1.Maximum = nEndLine
+        FrmMain.ToolStripProgressBar1.Maximum = Math.Max(0, nEndLine)
         FrmMain.ToolStripProgressBar1.Step = 1
         oPrg.m_oBasic.LoadScreenCodes()
 

@@ -196,6 +196,17 @@ Public Class BasicTests
     End Sub
 
     <Fact>
+    Public Sub BlankProgramGenerationEndsWithoutLines()
+        Dim oChild As frmProgram = EditorWindow(" ")
+        Dim oMain As FrmMain = MyProject.Forms.FrmMain
+        For Each oItem As ToolStripMenuItem In {oChild.ToFileToolStripMenuItem, oChild.ToMemoryToolStripMenuItem, oChild.CalcMemoryUsageToolStripMenuItem}
+            oChild.txtProgram.Text = " "
+            AnswerForm(Sub() Click(oItem), If(oItem Is oChild.CalcMemoryUsageToolStripMenuItem, "dlgProgStats", "DialogForm"), Sub(oForm) oForm.Close())
+            Assert.False(oMain.ToolStripStatusLabel1.Visible Or oMain.ToolStripProgressBar1.Visible, oItem.Text)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub StatementsAfterDataAndRepeatedScreenCodesAreTokenised()
         Dim oChild As frmProgram = EditorWindow("10 DATA 1,2:PRINT ""{2*home}""")
         Click(oChild.ToMemoryToolStripMenuItem)
