@@ -1495,14 +1495,14 @@ past_data:
             ' "PRINTTAB(5)X" becomes "PRINTTAB(5) X". A line with no ")" is returned early with a
             ' syntax error flagged.
             i = 1
-            While i < Len(szDelimitedLine)
+            While i <= Len(szDelimitedLine)
                 If Mid(szDelimitedLine, i, 1) = ")" Then
-                    If Mid(szDelimitedLine, i + 1, 1) = Chr(32) Then Exit While
+                    If Mid(szDelimitedLine, i + 1, 1) = Chr(32) Or i = Len(szDelimitedLine) Then Exit While
                     szDelimitedLine = InsertSpace(szDelimitedLine, i)
                     Exit While
                 End If
                 i = i + 1
-                If i >= Len(szDelimitedLine) Then
+                If i > Len(szDelimitedLine) Then
                     FrmMain.oTrace.TraceError("Line """ & szDelimitedLine & """ syntax error")
                     FrmMain.m_bPrgError = True
 

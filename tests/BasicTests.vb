@@ -207,6 +207,15 @@ Public Class BasicTests
     End Sub
 
     <Fact>
+    Public Sub PrintTabEndingTheLineIsNoSyntaxError()
+        Dim oChild As frmProgram = EditorWindow("10 PRINT TAB(5)")
+        MyProject.Forms.FrmMain.txtTrace.Text = ""
+        Click(oChild.ToMemoryToolStripMenuItem)
+        Assert.DoesNotContain("error", MyProject.Forms.FrmMain.txtTrace.Text)
+        Assert.Equal(New Byte() {&H99, &H20, &HA3, &H35, &H29, 0}, Memory(11).Skip(5))
+    End Sub
+
+    <Fact>
     Public Sub StatementsAfterDataAndRepeatedScreenCodesAreTokenised()
         Dim oChild As frmProgram = EditorWindow("10 DATA 1,2:PRINT ""{2*home}""")
         Click(oChild.ToMemoryToolStripMenuItem)
