@@ -356,6 +356,8 @@ Public Class CC64Prg
                                     End While
                                     bQuotes = False
                                     szLine = szLine + Chr(34)
+                                    ' An open string ends with its line, whose zero byte is already read.
+                                    If bUnterminatedString Then Exit While
                                 Else
                                     Select Case nByte
                                         ' Values 128 to 254 are BASIC keyword tokens, expanded
@@ -699,6 +701,8 @@ exit_read:
                                 End While
                                 bQuotes = False
                                 szLine = szLine + Chr(34)
+                                ' An open string ends with its line, whose zero byte is already read.
+                                If bUnterminatedString Then Exit While
                             Else
                                 Select Case nByte
                                     Case 128 To 254

@@ -53,6 +53,10 @@ Public Class ImportTests
         Assert.Equal("Imported BASIC File - " & Path.Combine(TestFolder, "first.prg"), oChild.Text)
         AnswerFileDialog(Sub() Click(oChild.ToFileToolStripMenuItem), Path.Combine(TestFolder, "again.prg"))
         Assert.Equal(File.ReadAllBytes(Path.Combine(TestFolder, "first.prg")), File.ReadAllBytes(Path.Combine(TestFolder, "again.prg")))
+
+        ' 10 PRINT"AB with its string left open, then 20 END; the import closes the string.
+        File.WriteAllBytes(Path.Combine(TestFolder, "open.prg"), {1, 8, &HA, 8, 10, 0, &H99, 34, 65, 66, 0, &HF, 8, 20, 0, &H80, 0, 0, 0})
+        Assert.EndsWith(vbCrLf & "10 PRINT""AB""" & vbCrLf & "20 END" & vbCrLf, ImportBasic(oMain, "open.prg"))
     End Sub
 
     <Fact>
