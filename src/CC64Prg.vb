@@ -465,7 +465,8 @@ exit_read:
 
     ''' <summary>
     ''' Same decoding as ImportPrg, but writes straight into frmProgram.txtProgram. Returns False
-    ''' when the .prg is not BASIC or the temporary D64 file is missing.
+    ''' when the .prg is not BASIC, the disk-image choice is cancelled or the temporary D64 file
+    ''' is missing.
     ''' </summary>
     Public Function ImportPrgBackup() As Boolean
         Dim openFileDialog1 As OpenFileDialog = New OpenFileDialog()
@@ -565,7 +566,8 @@ exit_read:
                                     MessageBoxIcon.Information)
                                 Return False
                             End If
-
+                        Else
+                            Return False
                         End If
 
                     End If
